@@ -16,6 +16,15 @@ namespace MeltaZa
     public class LormemexOcxApiClass : MeltaZa._DLormemexOcxApi, MeltaZa.LormemexOcxApi, MeltaZa._DLormemexOcxApiEvents_Event
     {
         
+        [global::System.Runtime.InteropServices.DispIdAttribute(1)]
+        public virtual extern int ActiveReportType { [global::System.Runtime.InteropServices.DispIdAttribute(1)] [global::System.Runtime.CompilerServices.MethodImplAttribute(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; [global::System.Runtime.InteropServices.DispIdAttribute(1)] [global::System.Runtime.CompilerServices.MethodImplAttribute(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] set; }
+        
+        public virtual extern event MeltaZa._DLormemexOcxApiEvents_OnOrderRecvEventHandler OnOrderRecv;
+        
+        public virtual extern event MeltaZa._DLormemexOcxApiEvents_OnErrorRecvEventHandler OnErrorRecv;
+        
+        public virtual extern event MeltaZa._DLormemexOcxApiEvents_OnOrderRecv2EventHandler OnOrderRecv2;
+        
         /// <summary>
         /// DispId is the number the control is invoked by. Renumbering any member sends the call to
         /// a different control member with no compile error, so the DispIds from 5 to 62 must stay

@@ -18,6 +18,12 @@ namespace MeltaZa {
     public interface _DLormemexOcxApi {
         
         /// <summary>
+        /// Which report kind the control pushes through OnOrderRecv2.
+        /// </summary>
+        [DispId(1)]
+        int ActiveReportType { [DispId(1)] get; [DispId(1)] set; }
+        
+        /// <summary>
         /// Every member marshals its string arguments and results as BSTR. A null C# string is
         /// passed as a null BSTR, and the runtime frees each returned BSTR after copying it into a
         /// managed string. The DispIds from 5 upward must match the control's type library one to

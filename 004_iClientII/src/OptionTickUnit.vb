@@ -15,6 +15,9 @@ Public Class OptionTickUnit
         End Set
     End Property
 
+    ''' <summary>The contract month the tick applies to, compared with the order's month.</summary>
+    Public Property Year As String
+
     Public Property StartPrice() As Decimal
         Get
             Return _startPrice

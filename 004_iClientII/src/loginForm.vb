@@ -3,7 +3,7 @@ Imports System.Xml
 
 Public Class loginForm
     Public _ver As String = "1.00"
-    Private imagePath As String = Application.StartupPath & "\image\"
+    Private imagePath As String = IO.Path.Combine(Application.StartupPath, "image") & IO.Path.DirectorySeparatorChar
     Private _paintFlag As Integer = 0
     Public buffAcc As String
     Public buffPwd As String

@@ -48,6 +48,7 @@ Partial Public Class mainForm
         _buffPwd = loginForm.buffPwd
 
         '宣告socket 連線類別
+        If IO.File.Exists(Application.StartupPath & "\system\ip.txt") Then _ip = IO.File.ReadAllText(Application.StartupPath & "\system\ip.txt").Trim()
         socket = New SocketClient.ClientSocket(_ip, Integer.Parse(CStr(_port)))
         socket.registerDeleagte(AddressOf InsMessage)
         socket.registerTipDeleagte(AddressOf tipMessage)

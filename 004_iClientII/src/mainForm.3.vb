@@ -112,7 +112,7 @@ Partial Public Class mainForm
             End Select
 
             api_sendOrder(ord.FuturesExchangeCode, ord.ProductCode, ord.Month, ord.Currency, _
-                          ord.TradeFlag.ToString, ord.BuyIn, ord.SendPrice, ord.Transaction, ord.StrikePrice, ord.CallPut)
+                          IIf(ord.TradeFlag = TradeType.Buy, "B", "S"), ord.BuyIn, ord.SendPrice, ord.Transaction, ord.StrikePrice, ord.CallPut)
 
             '存入新單
             _order.Add(ord)
@@ -217,6 +217,13 @@ Partial Public Class mainForm
         ' left it.
         updateDGV()
         Threading.Monitor.Exit(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Started on its own thread for each PurchaseSignal; the netting runs on the UI thread.
+    ''' </summary>
+    Private Sub addOrder(ByVal recMessage As Object)
+        Me.Invoke(New backCalcOrder(AddressOf calcOrder), recMessage)
     End Sub
 
     Private Sub main()

@@ -318,31 +318,31 @@ Partial Public Class mainForm
     End Function
     Private Sub b_loginConcords_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_loginConcords.MouseHover
         If _apiLoginFlag = 0 Then
-            b_loginConcords.BackgroundImage = Image.FromFile(image & "ap_m_10_on.jpg")
+            b_loginConcords.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_10_on.jpg")
         Else
-            b_loginConcords.BackgroundImage = Image.FromFile(image & "ap_m_00_exit.jpg")
+            b_loginConcords.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_00_exit.jpg")
         End If
 
     End Sub
     Private Sub b_loginConcords_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_loginConcords.MouseLeave
         If _apiLoginFlag = 0 Then
-            b_loginConcords.BackgroundImage = Image.FromFile(image & "ap_m_10.jpg")
+            b_loginConcords.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_10.jpg")
         Else
-            b_loginConcords.BackgroundImage = Image.FromFile(image & "ap_m_10_act.jpg")
+            b_loginConcords.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_10_act.jpg")
         End If
 
     End Sub
     Private Sub b_accountSetting_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_accountSetting.MouseHover
-        b_accountSetting.BackgroundImage = Image.FromFile(image & "ap_m_20_on.jpg")
+        b_accountSetting.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_20_on.jpg")
     End Sub
     Private Sub b_accountSetting_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_accountSetting.MouseLeave
-        b_accountSetting.BackgroundImage = Image.FromFile(image & "ap_m_20.jpg")
+        b_accountSetting.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_20.jpg")
     End Sub
     Private Sub b_smsSetting_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_smsSetting.MouseHover
-        b_smsSetting.BackgroundImage = Image.FromFile(image & "ap_m_30_on.jpg")
+        b_smsSetting.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_30_on.jpg")
     End Sub
     Private Sub b_smsSetting_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_smsSetting.MouseLeave
-        b_smsSetting.BackgroundImage = Image.FromFile(image & "ap_m_30.jpg")
+        b_smsSetting.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_30.jpg")
     End Sub
     Private Sub b_smsSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_smsSetting.Click
         Try
@@ -355,10 +355,10 @@ Partial Public Class mainForm
         smsSettingForm.Show()
     End Sub
     Private Sub b_advise_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_advise.MouseHover
-        b_advise.BackgroundImage = Image.FromFile(image & "ap_m_40_on.jpg")
+        b_advise.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_40_on.jpg")
     End Sub
     Private Sub b_advise_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_advise.MouseLeave
-        b_advise.BackgroundImage = Image.FromFile(image & "ap_m_40.jpg")
+        b_advise.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_40.jpg")
     End Sub
     Private Sub b_advise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_advise.Click
         Try
@@ -371,45 +371,45 @@ Partial Public Class mainForm
         signalSetting.Show()
     End Sub
     Private Sub b_about_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_about.MouseHover
-        b_about.BackgroundImage = Image.FromFile(image & "ap_m_50_on.jpg")
+        b_about.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_50_on.jpg")
     End Sub
     Private Sub b_about_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_about.MouseLeave
-        b_about.BackgroundImage = Image.FromFile(image & "ap_m_50.jpg")
+        b_about.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_m_50.jpg")
     End Sub
 
 
     Private Sub b_minimun_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_minimun.MouseHover
-        b_minimun.BackgroundImage = Image.FromFile(image & "ap_c_01_on.jpg")
+        b_minimun.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_c_01_on.jpg")
     End Sub
     Private Sub b_minimun_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_minimun.MouseLeave
-        b_minimun.BackgroundImage = Image.FromFile(image & "ap_c_01.jpg")
+        b_minimun.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_c_01.jpg")
     End Sub
     Private Sub b_maxmun_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_maxmun.MouseHover
-        b_maxmun.BackgroundImage = Image.FromFile(image & "ap_c_02_on.jpg")
+        b_maxmun.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_c_02_on.jpg")
     End Sub
     Private Sub b_maxmun_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_maxmun.MouseLeave
-        b_maxmun.BackgroundImage = Image.FromFile(image & "ap_c_02.jpg")
+        b_maxmun.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_c_02.jpg")
     End Sub
     Private Sub b_close_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_close.MouseHover
-        b_close.BackgroundImage = Image.FromFile(image & "ap_c_03_on.jpg")
+        b_close.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_c_03_on.jpg")
     End Sub
     Private Sub b_close_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_close.MouseLeave
-        b_close.BackgroundImage = Image.FromFile(image & "ap_c_03.jpg")
+        b_close.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_c_03.jpg")
     End Sub
 
     Private Sub b_phone_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_phone.MouseHover
         If _smsFlag = True Then
-            b_phone.BackgroundImage = Image.FromFile(image & "ap_f_10.gif")
+            b_phone.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_f_10.gif")
         Else
-            b_phone.BackgroundImage = Image.FromFile(image & "ap_f_10_on.gif")
+            b_phone.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_f_10_on.gif")
         End If
 
     End Sub
     Private Sub b_phone_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_phone.MouseLeave
         If _smsFlag = False Then
-            b_phone.BackgroundImage = Image.FromFile(image & "ap_f_10.gif")
+            b_phone.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_f_10.gif")
         Else
-            b_phone.BackgroundImage = Image.FromFile(image & "ap_f_10_on.gif")
+            b_phone.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_f_10_on.gif")
         End If
     End Sub
     Private Sub b_phone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_phone.Click
@@ -422,16 +422,16 @@ Partial Public Class mainForm
 
     Private Sub b_soundSetting_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_soundSetting.MouseHover
         If _soundFlag = True Then
-            b_soundSetting.BackgroundImage = Image.FromFile(image & "ap_f_20_on.gif")
+            b_soundSetting.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_f_20_on.gif")
         Else
-            b_soundSetting.BackgroundImage = Image.FromFile(image & "ap_f_20.gif")
+            b_soundSetting.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_f_20.gif")
         End If
     End Sub
     Private Sub b_soundSetting_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_soundSetting.MouseLeave
         If _soundFlag = True Then
-            b_soundSetting.BackgroundImage = Image.FromFile(image & "ap_f_20_on.gif")
+            b_soundSetting.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_f_20_on.gif")
         Else
-            b_soundSetting.BackgroundImage = Image.FromFile(image & "ap_f_20.gif")
+            b_soundSetting.BackgroundImage = System.Drawing.Image.FromFile(image & "ap_f_20.gif")
         End If
     End Sub
     Private Sub b_soundSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_soundSetting.Click

@@ -313,7 +313,7 @@ Partial Public Class mainForm
                 If productInfo.FutureOrOption Then
                     ' Option ticks are keyed by commodity plus Year, which is compared to the
                     ' order month.
-                    Dim optionTickUnitInfo = lstOptionTickUnit.Where(Function(y) y.Commodity = productInfo.Commodity AndAlso y.Year = month).FirstOrDefault()
+                    Dim optionTickUnitInfo = lstOptionTickUnit.Where(Function(y) y.ProductCode = productInfo.Commodity AndAlso y.Year = month).FirstOrDefault()
                     If optionTickUnitInfo IsNot Nothing Then
                         tickUnit = optionTickUnitInfo.TickUnit
                     End If

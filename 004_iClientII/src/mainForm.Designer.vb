@@ -23,7 +23,7 @@ Partial Class mainForm
         Me.DataGridView3 = New System.Windows.Forms.DataGridView()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.b_loginMelratix = New System.Windows.Forms.Button()
+        Me.b_loginConcords = New System.Windows.Forms.Button()
         Me.runMessage = New System.Windows.Forms.Label()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.b_MultiAccount = New System.Windows.Forms.Button()
@@ -280,18 +280,18 @@ Partial Class mainForm
         Me.PictureBox1.TabIndex = 29
         Me.PictureBox1.TabStop = False
         '
-        'b_loginMelratix
+        'b_loginConcords
         '
-        Me.b_loginMelratix.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
-        Me.b_loginMelratix.FlatAppearance.BorderSize = 0
-        Me.b_loginMelratix.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.b_loginMelratix.ForeColor = System.Drawing.SystemColors.Control
-        Me.b_loginMelratix.ImageAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.b_loginMelratix.Location = New System.Drawing.Point(231, 6)
-        Me.b_loginMelratix.Name = "b_loginMelratix"
-        Me.b_loginMelratix.Size = New System.Drawing.Size(80, 97)
-        Me.b_loginMelratix.TabIndex = 30
-        Me.b_loginMelratix.UseVisualStyleBackColor = True
+        Me.b_loginConcords.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
+        Me.b_loginConcords.FlatAppearance.BorderSize = 0
+        Me.b_loginConcords.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.b_loginConcords.ForeColor = System.Drawing.SystemColors.Control
+        Me.b_loginConcords.ImageAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.b_loginConcords.Location = New System.Drawing.Point(231, 6)
+        Me.b_loginConcords.Name = "b_loginConcords"
+        Me.b_loginConcords.Size = New System.Drawing.Size(80, 97)
+        Me.b_loginConcords.TabIndex = 30
+        Me.b_loginConcords.UseVisualStyleBackColor = True
         '
         'runMessage
         '
@@ -409,7 +409,7 @@ Partial Class mainForm
         Me.Controls.Add(Me.b_MultiAccount)
         Me.Controls.Add(Me.AxLormemexOcxApi1)
         Me.Controls.Add(Me.runMessage)
-        Me.Controls.Add(Me.b_loginMelratix)
+        Me.Controls.Add(Me.b_loginConcords)
         Me.Controls.Add(Me.systemMessage)
         Me.Controls.Add(Me.PictureBox1)
         Me.Controls.Add(Me.DataGridView3)

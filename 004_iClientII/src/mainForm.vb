@@ -67,7 +67,7 @@ Partial Public Class mainForm
 #Region " Global "
     Dim socket As SocketClient.ClientSocket
     Dim Msg As New SocketClient.SocketMessage
-    Dim _ip As String = "203.0.113.10" '2015/08/28 更換預設Ip for︰使用者IP無更新檔，會連到舊主機
+    Dim _ip As String = "203.0.113.10" '2015/08/28 更換預設Ip for︰使用者IP無更新檔(system\ip.txt)，會連到舊主機
     Dim _port As Integer = 1024
     ''' <summary>
     ''' The DDE conversation uses service "MMSDDE" and topic "FUSA". Passing Me as the
@@ -78,7 +78,7 @@ Partial Public Class mainForm
     ''' <summary>
     ''' The path ends with a backslash, so an image file name can be appended to it directly.
     ''' </summary>
-    Dim image As String = Application.StartupPath & "\image\"
+    Dim image As String = IO.Path.Combine(Application.StartupPath, "image") & IO.Path.DirectorySeparatorChar
     ''' <summary>
     ''' CS_DROPSHADOW is the Win32 class style bit for a drop shadow, and -26 is the GCL_STYLE
     ''' index. A style changed through SetClassLong applies to every window of the class.
