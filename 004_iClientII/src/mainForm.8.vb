@@ -263,6 +263,8 @@ Partial Public Class mainForm
     End Sub
 
     Private Sub mainForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        ' Application.Exit below raises this event again for every open form; that second round saves nothing.
+        If e.CloseReason = CloseReason.ApplicationExitCall Then Return
         ' State is saved before the tray icon is hidden and the application exits.
         mainClosing()
         ' Hiding the tray icon first keeps it from staying in the notification area after exit.

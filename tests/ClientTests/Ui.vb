@@ -1,0 +1,87 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the forms on one thread with a message loop, as the program does, while a test drives them from its own
+''' thread. Application.Exit (the main window's close) ends the loop; the next call starts a new one.
+''' </summary>
+Public Module Ui
+    Private host As Form
+
+    ''' <summary>
+    ''' The program keeps its files beside the running executable, which under the test host is the host's folder:
+    ''' the art goes there once, as the build puts it beside iClientII.exe.
+    ''' </summary>
+    Private Sub EnsureStarted()
+        If host IsNot Nothing AndAlso Not host.IsDisposed AndAlso host.IsHandleCreated Then Return
+        Directory.CreateDirectory(StartupFile("image"))
+        For Each art In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "image"))
+            File.Copy(art, StartupFile("image", Path.GetFileName(art)), True)
+        Next
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                host = New Form()
+                                Dim h = host.Handle
+                                ready.Set()
+                                Application.Run()
+                                host.Dispose()
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        ready.WaitOne()
+    End Sub
+
+    Public Sub Run(ByVal action As Action)
+        EnsureStarted()
+        host.Invoke(action)
+    End Sub
+
+    Public Function Read(Of T)(ByVal f As Func(Of T)) As T
+        EnsureStarted()
+        Return CType(host.Invoke(f), T)
+    End Function
+
+    ''' <summary>Waits until the condition, read on the UI thread, holds.</summary>
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 30)
+        Dim deadline = Date.Now.AddSeconds(seconds)
+        While Date.Now < deadline
+            If Read(condition) Then Return
+            Thread.Sleep(100)
+        End While
+        Assert.True(Read(condition), "condition not met in time")
+    End Sub
+
+    ''' <summary>Closes the open message boxes and returns their texts.</summary>
+    Public Function CloseMessageBoxes() As List(Of String)
+        Return Read(Function()
+                        Dim texts As New List(Of String)
+                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                            If f.GetType().Name = "MessageBoxForm" Then
+                                Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                texts.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
+                                f.DialogResult = DialogResult.Yes
+                                f.Close()
+                            End If
+                        Next
+                        Return texts
+                    End Function)
+    End Function
+
+    ''' <summary>Waits for a message box and closes it, returning its text.</summary>
+    Public Function WaitForMessageBox(Optional ByVal seconds As Integer = 30) As String
+        Dim deadline = Date.Now.AddSeconds(seconds)
+        While Date.Now < deadline
+            Dim texts = CloseMessageBoxes()
+            If texts.Count > 0 Then Return texts(0)
+            Thread.Sleep(100)
+        End While
+        Assert.Fail("no message box")
+        Return Nothing
+    End Function
+
+    Public Function StartupFile(ByVal ParamArray parts As String()) As String
+        Return Path.Combine({Application.StartupPath}.Concat(parts).ToArray())
+    End Function
+End Module
