@@ -1,5 +1,3 @@
-Imports iClientII.My
-
 Public Class LoginTests
     <Fact>
     Public Sub LoginSavesTheAccountAndTheNextStartPrefillsIt()
@@ -24,6 +22,5 @@ Public Class LoginTests
                              Return values
                          End Function)
         Assert.Equal("demo/demo123", shown)
-        Run(Sub() MyProject.Forms.mainForm.Close())
     End Sub
 End Class

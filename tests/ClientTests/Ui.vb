@@ -8,19 +8,23 @@ Imports System.Threading
 ''' </summary>
 Public Module Ui
     Private host As Form
+    ''' <summary>Exceptions the forms' event handlers threw on the UI thread.</summary>
+    Public ReadOnly Errors As New List(Of String)
 
     ''' <summary>
     ''' The program keeps its files beside the running executable, which under the test host is the host's folder:
-    ''' the art goes there once, as the build puts it beside iClientII.exe.
+    ''' the art and the user32 stand-in go there once, as the build puts them beside iClientII.exe.
     ''' </summary>
     Private Sub EnsureStarted()
         If host IsNot Nothing AndAlso Not host.IsDisposed AndAlso host.IsHandleCreated Then Return
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libuser32.so"), StartupFile("libuser32.so"), True)
         Directory.CreateDirectory(StartupFile("image"))
         For Each art In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "image"))
             File.Copy(art, StartupFile("image", Path.GetFileName(art)), True)
         Next
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
+                                AddHandler Application.ThreadException, Sub(o, e) Errors.Add(e.Exception.ToString())
                                 host = New Form()
                                 Dim h = host.Handle
                                 ready.Set()
@@ -34,13 +38,19 @@ Public Module Ui
     End Sub
 
     Public Sub Run(ByVal action As Action)
-        EnsureStarted()
-        host.Invoke(action)
+        Read(Function()
+                 action()
+                 Return True
+             End Function)
     End Sub
 
+    ''' <summary>Runs f on the UI thread; fails rather than waits forever when the UI thread is blocked.</summary>
     Public Function Read(Of T)(ByVal f As Func(Of T)) As T
         EnsureStarted()
-        Return CType(host.Invoke(f), T)
+        If Not host.InvokeRequired Then Return f()
+        Dim result = host.BeginInvoke(f)
+        Assert.True(result.AsyncWaitHandle.WaitOne(60000), "the UI thread is blocked")
+        Return CType(host.EndInvoke(result), T)
     End Function
 
     ''' <summary>Waits until the condition, read on the UI thread, holds.</summary>
@@ -48,21 +58,23 @@ Public Module Ui
         Dim deadline = Date.Now.AddSeconds(seconds)
         While Date.Now < deadline
             If Read(condition) Then Return
-            Thread.Sleep(100)
+            Thread.Sleep(500)
         End While
-        Assert.True(Read(condition), "condition not met in time")
+        Assert.True(Read(condition), "condition not met in time; open: " & Read(Function() String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name & ":" & f.Controls.OfType(Of TextBox).Select(Function(t) t.Text).FirstOrDefault()))) & "; errors: " & String.Join(" | ", Errors))
     End Sub
 
     ''' <summary>Closes the open message boxes and returns their texts.</summary>
+    Private ReadOnly answered As New HashSet(Of Form)
+
     Public Function CloseMessageBoxes() As List(Of String)
         Return Read(Function()
                         Dim texts As New List(Of String)
                         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                            If f.GetType().Name = "MessageBoxForm" Then
+                            If f.GetType().Name = "MessageBoxForm" AndAlso answered.Add(f) Then
                                 Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                 texts.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
-                                f.DialogResult = DialogResult.Yes
-                                f.Close()
+                                Dim box = f
+                                box.BeginInvoke(New Action(Sub() box.DialogResult = DialogResult.Yes))
                             End If
                         Next
                         Return texts
