@@ -150,6 +150,7 @@ Partial Public Class mainForm
                         '撈憑證
                         IDCardNumber = AxLormemexOcxApi1.AddUserInfo(accountInfo.idCardNumbers, accountInfo.voucherPassWord, accountInfo.voucherPath)
                         If IDCardNumber.Contains("OK") Then
+                            accountInfo.Login = 1
                             systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString.Substring(0, 12) & " (" & accountInfo.idCardNumbers & ") 憑證設定成功" & vbCrLf)
                         Else
                             systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString.Substring(0, 12) & " 憑證設定失敗，請檢查錯誤訊息：" & IDCardNumber & vbCrLf)

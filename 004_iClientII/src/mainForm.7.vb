@@ -233,10 +233,10 @@ Partial Public Class mainForm
                 writeErr(ex.ToString)
             End Try
         End If
-        ' Only accounts whose Login equals 1 are queried. ToList takes a snapshot, so changes to
-        ' lstAccount while a MsgBox is open do not break this loop. When flag is 3, neither branch
-        ' matches and the loop adds nothing.
-        For Each Myaccount As Account In (From acc In lstAccount Where (acc.Login = 1)).ToList
+        ' Only accounts whose Login equals 1 are queried; with no multiAccount.xml there are none. ToList
+        ' takes a snapshot, so changes to lstAccount while a MsgBox is open do not break this loop. When
+        ' flag is 3, neither branch matches and the loop adds nothing.
+        For Each Myaccount As Account In (From acc In If(lstAccount, New List(Of Account)) Where (acc.Login = 1)).ToList
             If flag = 1 Then
                 Try
                     ' Same parsing and column layout as the main-account block above, but using
