@@ -5,7 +5,15 @@ set -u
 cd "$(dirname "$0")/../.."
 dotnet build iClient.slnx || exit 1
 failed=0
+passes=0
+fails=0
 for class in $(grep -ho "^Public Class [A-Za-z]*Tests" tests/ClientTests/*.vb | awk '{print $3}' | sort); do
-  dotnet test tests/ClientTests/ClientTests.vbproj --no-build --filter "FullyQualifiedName~ClientTests.$class." || failed=1
+  if dotnet test tests/ClientTests/ClientTests.vbproj --no-build --filter "FullyQualifiedName~ClientTests.$class."; then
+    passes=$((passes + 1))
+  else
+    fails=$((fails + 1))
+    failed=1
+  fi
 done
+echo "classes: $passes passed, $fails failed"
 exit $failed
