@@ -30,7 +30,6 @@ namespace LormemexOcx
         private readonly HashSet<string> tradable = new HashSet<string>();
         private readonly List<Order> orders = new List<Order>();
         private string loginId;
-        private bool linkDown;
         private int lastOrderNo;
 
         public event _DLormemexOcxApiEvents_OnOrderRecvEventHandler OnOrderRecv;
@@ -55,7 +54,6 @@ namespace LormemexOcx
             User user;
             if (!users.TryGetValue(login_id ?? "", out user) || user.Password != login_pass) return "6002-身分證號或密碼錯誤";
             loginId = user.Id;
-            linkDown = false;
             tradable.Add(user.Firm + "|" + user.Account);
             return "OK-登入成功";
         }
@@ -68,17 +66,10 @@ namespace LormemexOcx
             return "OK-登出成功";
         }
 
-        /// <summary>The trading server's link drops: isConnect reports 6051 until the next Login.</summary>
-        public void DropLink()
-        {
-            linkDown = true;
-        }
-
-        public bool isLogin() { return loginId != null && !linkDown; }
+        public bool isLogin() { return loginId != null; }
 
         public string isConnect()
         {
-            if (linkDown) return "6051-與主機連線中斷";
             return loginId == null ? "6001-尚未登入" : "6000-連線正常";
         }
 
@@ -119,7 +110,7 @@ namespace LormemexOcx
 
         private string Place(string kind, string firm, string actno, string order_string, int count, int market, int price, int qty, int strike, int callPut, int exchange)
         {
-            if (loginId == null || linkDown) return "6001-尚未登入";
+            if (loginId == null) return "6001-尚未登入";
             if (!tradable.Contains(firm + "|" + actno)) return "7002-帳號未登入或未設定憑證";
             string[] f = (order_string ?? "").Split('|');
             int lots;

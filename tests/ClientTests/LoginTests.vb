@@ -1,8 +1,6 @@
 Public Class LoginTests
     <Fact>
     Public Sub LoginSavesTheAccountAndTheNextStartPrefillsIt()
-        Directory.CreateDirectory(StartupFile("system"))
-        File.WriteAllText(StartupFile("system", "ip.txt"), "127.0.0.1")
         Run(Sub()
                 Dim login As New iClientII.loginForm
                 login.Show()

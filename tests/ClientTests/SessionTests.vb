@@ -1,7 +1,7 @@
 Imports iClientII.My
 Imports SocketClient
 
-''' <summary>A session with the stand-in signal server on 127.0.0.1:1024, where the client's system\ip.txt points.</summary>
+''' <summary>A session with the stand-in signal server on 127.0.0.1:1024, where Ui points the client's system\ip.txt.</summary>
 Public MustInherit Class SessionFixture
     Implements IDisposable
 
@@ -9,18 +9,12 @@ Public MustInherit Class SessionFixture
 
     Public Sub New()
         server.Start()
-        Directory.CreateDirectory(StartupFile("system"))
-        File.WriteAllText(StartupFile("system", "ip.txt"), "127.0.0.1")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         server.Command("drop")
         server.Command("quit")
     End Sub
-
-    Protected Function Log(ByVal form As iClientII.mainForm) As String
-        Return Read(Function() form.systemMessage.Text)
-    End Function
 
     Protected Function Open(ByVal account As String, ByVal password As String, Optional ByVal defaultInstance As Boolean = True) As iClientII.mainForm
         Return Read(Function()
