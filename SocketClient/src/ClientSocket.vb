@@ -7,8 +7,10 @@ Imports Newtonsoft.Json
 
 ''' <summary>
 ''' Client side of the signal server's protocol: one SocketMessage a line, as JSON in UTF-8. Received messages
-''' that carry tip text go to the tip delegate and all others to the main delegate, each on the receiving
-''' thread. A link that drops, rather than being closed here, hands the main delegate a BadConnShutDown message.
+''' that carry tip text go to the tip delegate and all others to the main delegate, on the thread that created
+''' the ClientSocket when it has a synchronization context (a form's: Mono's controls hang when touched from other
+''' threads), else on the receiving thread. A link that drops, rather than being closed here, hands the main
+''' delegate a BadConnShutDown message.
 ''' </summary>
 Public Class ClientSocket
     Private ReadOnly _ip As String
@@ -18,6 +20,7 @@ Public Class ClientSocket
     Private _closing As Boolean
     Private _messageHandler As SocketMessageHandler
     Private _tipHandler As SocketMessageHandler
+    Private ReadOnly _context As SynchronizationContext = SynchronizationContext.Current
 
     Public Sub New(ByVal ip As String, ByVal port As Integer)
         _ip = ip
@@ -78,9 +81,9 @@ Public Class ClientSocket
             While line IsNot Nothing
                 Dim message As SocketMessage = JsonConvert.DeserializeObject(Of SocketMessage)(line)
                 If message.TipMessage IsNot Nothing AndAlso message.TipMessage.Count > 0 Then
-                    If _tipHandler IsNot Nothing Then _tipHandler(message)
+                    If _tipHandler IsNot Nothing Then Deliver(_tipHandler, message)
                 ElseIf _messageHandler IsNot Nothing Then
-                    _messageHandler(message)
+                    Deliver(_messageHandler, message)
                 End If
                 line = reader.ReadLine()
             End While
@@ -92,7 +95,15 @@ Public Class ClientSocket
             Dim dropped As New SocketMessage
             dropped.Command = Instruction.BadConnShutDown
             dropped.SendDataTime = Date.Now
-            _messageHandler(dropped)
+            Deliver(_messageHandler, dropped)
+        End If
+    End Sub
+
+    Private Sub Deliver(ByVal handler As SocketMessageHandler, ByVal message As SocketMessage)
+        If _context Is Nothing Then
+            handler(message)
+        Else
+            _context.Send(Sub(state) handler(message), Nothing)
         End If
     End Sub
 
