@@ -46,7 +46,7 @@ Partial Class MultiAccount
         '
         Me.dgvAccount.AllowUserToAddRows = False
         Me.dgvAccount.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dgvAccount.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.chkBox, Me.branchCompanyCode, Me.accountCode, Me.voucherPassWord, Me.idCardNumbers, Me.multiple, Me.voucherPath})
+        Me.dgvAccount.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.chkBox, Me.branchCompanyCode, Me.accountCode, Me.voucherPassWord, Me.voucherPath, Me.idCardNumbers, Me.multiple})
         Me.dgvAccount.Location = New System.Drawing.Point(14, 52)
         Me.dgvAccount.Name = "dgvAccount"
         Me.dgvAccount.RowTemplate.Height = 24

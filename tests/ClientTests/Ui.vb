@@ -13,12 +13,11 @@ Public Module Ui
 
     ''' <summary>
     ''' The program keeps its files beside the running executable, which under the test host is the host's folder:
-    ''' the art and the user32 stand-in go there once, as the build puts them beside iClientII.exe, and system\ip.txt points
-    ''' the client at this machine.
+    ''' the art goes there once, as the build puts it beside iClientII.exe, and system\ip.txt points the client at this
+    ''' machine. (The user32 stand-in is found beside the loaded assemblies: xunit.runner.json turns shadow copies off.)
     ''' </summary>
     Private Sub EnsureStarted()
         If host IsNot Nothing AndAlso Not host.IsDisposed AndAlso host.IsHandleCreated Then Return
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libuser32.so"), StartupFile("libuser32.so"), True)
         Directory.CreateDirectory(StartupFile("system"))
         File.WriteAllText(StartupFile("system", "ip.txt"), "127.0.0.1")
         Directory.CreateDirectory(StartupFile("image"))
