@@ -220,10 +220,23 @@ Partial Public Class mainForm
     End Sub
 
     ''' <summary>
-    ''' Started on its own thread for each PurchaseSignal; the netting runs on the UI thread.
+    ''' Started on its own thread for each PurchaseSignal; the netting runs on the UI thread. The signal then goes out
+    ''' by SMS (phone button and smsSetting both on) and by e-mail (smsSetting), on the UI thread where the senders log;
+    ''' a failure to send is only logged.
     ''' </summary>
     Private Sub addOrder(ByVal recMessage As Object)
         Me.Invoke(New backCalcOrder(AddressOf calcOrder), recMessage)
+        Dim ord As Order = CType(recMessage, SocketMessage).ListOrder.FirstOrDefault
+        If ord Is Nothing Then Return
+        Dim text As String = ord.ExpertName & " " & Choose(ord.TradeFlag + 1, "買進", "賣出", "平倉") & " " & ord.ProductName & " " & ord.Month & " " & ord.BuyIn & "口 " & ord.SendPrice
+        Me.Invoke(New Action(Sub()
+                                 Try
+                                     If _smsFlag AndAlso _smsOnOff Then sendSMS(text)
+                                 Catch ex As Exception
+                                     systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString.Substring(0, 12) & " [ERR] 台灣簡訊：" & ex.Message & vbCrLf)
+                                 End Try
+                                 If _gmailOnOff Then sendEmail(text, " " & text)
+                             End Sub))
     End Sub
 
     Private Sub main()

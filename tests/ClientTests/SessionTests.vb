@@ -11,7 +11,7 @@ Public MustInherit Class SessionFixture
         server.Start()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         server.Command("drop")
         server.Command("quit")
     End Sub

@@ -5,7 +5,7 @@ set -u
 cd "$(dirname "$0")/../.."
 dotnet build iClient.slnx || exit 1
 run_class() {
-  timeout 240 dotnet test tests/ClientTests/ClientTests.vbproj --no-build --filter "FullyQualifiedName~ClientTests.$1."
+  timeout 150 dotnet test tests/ClientTests/ClientTests.vbproj --no-build --filter "FullyQualifiedName~ClientTests.$1."
   local rc=$?
   pkill -f "TestHostNetFramework/testhost" || true
   return $rc
@@ -15,7 +15,7 @@ passes=0
 fails=0
 for class in $(grep -ho "^Public Class [A-Za-z]*Tests" tests/ClientTests/*.vb | awk '{print $3}' | sort); do
   # Mono's forms are touched from the client's socket threads, which now and then stalls a run: such a class
-  # is stopped after four minutes and run once more, and a test host left behind is ended before the next class.
+  # is stopped after two and a half minutes and run once more, and a test host left behind is ended before the next class.
   if run_class "$class" || run_class "$class"; then
     passes=$((passes + 1))
   else
