@@ -22,6 +22,7 @@ Public Class NotifyTests
 
     Public Overrides Sub Dispose()
         standIns.ForEach(Sub(p) p.Kill())
+        File.Delete(StartupFile("system", "smsSetting.xml"))
         MyBase.Dispose()
     End Sub
 
