@@ -33,6 +33,7 @@ Public MustInherit Class ApiFixture
         Dim main = Open("demo", "demo123")
         WaitFor(Function() main.systemMessage.Text.Contains("登入成功"))
         Run(Sub() main.b_loginConcords.PerformClick())
+        WaitFor(Function() main.systemMessage.Text.Contains("API 可用下單帳號"))
         Return main
     End Function
 End Class
@@ -67,7 +68,6 @@ Public Class ApiOrderTests
         SaveAccountSetting("pass1234")
         SaveSignalSetting("LMT", 2, 10, "1|1|1|1|0|0|0")
         Dim main = ApiLogin()
-        WaitFor(Function() main.systemMessage.Text.Contains("API 可用下單帳號"))
         server.Command("signal 王老師 B TXF 2 23000")
         WaitFor(Function() main.systemMessage.Text.Contains("國內期貨委託中") AndAlso Reports(main.DataGridView3) = "TXF|B|4|23002")
         Assert.Equal("TXF|B|4|23002", Reports(main.DataGridView2))
@@ -88,7 +88,6 @@ Public Class ApiOrderRuleTests
         SaveAccountSetting("pass1234")
         SaveSignalSetting("MKT", 1, 0, "1|0|1|1|1|23000|0")
         Dim main = ApiLogin()
-        WaitFor(Function() main.systemMessage.Text.Contains("API 可用下單帳號"))
         server.Command("signal 王老師 B MXF 1 23000")
         server.Command("signal 王老師 B TXF 1 23000")
         WaitFor(Function() main.systemMessage.Text.Contains("期貨單轉選擇權 賣出 履約價：23000 Put") AndAlso Reports(main.DataGridView2) = "TXO-23000-P|S|1|0")
@@ -126,7 +125,6 @@ Public Class MultiAccountTests
         File.WriteAllText(StartupFile("system", "multiAccount.xml"), "<ArrayOfAccount><Account><chkBox>false</chkBox><branchCompanyCode>F001</branchCompanyCode><accountCode>7654321</accountCode>" &
             "<voucherPassWord>pass5678</voucherPassWord><voucherPath>" & StartupFile("cert") & "</voucherPath><idCardNumbers>B223456789</idCardNumbers><multiple>3</multiple></Account></ArrayOfAccount>")
         Dim main = ApiLogin()
-        WaitFor(Function() main.systemMessage.Text.Contains("API 可用下單帳號"))
         Run(Sub() main.BeginInvoke(New Action(AddressOf main.b_MultiAccount.PerformClick)))
         Dim dialog = Read(Function() iClientII.My.MyProject.Forms.MultiAccount)
         WaitFor(Function() dialog.Visible AndAlso dialog.dgvAccount.Rows.Count = 2)

@@ -9,6 +9,14 @@ Public MustInherit Class DialogFixture
         Run(Sub() button.BeginInvoke(New Action(AddressOf button.PerformClick)))
     End Sub
 
+    ''' <summary>Opens a dialog from its mainForm button and returns it once it shows.</summary>
+    Protected Shared Function OpenDialog(Of T As Form)(ByVal button As Button, ByVal dialog As Func(Of T)) As T
+        Press(button)
+        Dim form = Read(dialog)
+        WaitFor(Function() form.Visible)
+        Return form
+    End Function
+
     Protected Shared Function Saved(ByVal file As String) As String
         Return IO.File.ReadAllText(StartupFile("system", file))
     End Function
@@ -21,9 +29,7 @@ Public Class AccountSettingTests
     <Fact>
     Public Sub AccountSettingsRoundTrip()
         Dim main = Open("demo", "demo123")
-        Press(main.b_accountSetting)
-        Dim dialog = Read(Function() MyProject.Forms.accountSetting)
-        WaitFor(Function() dialog.Visible)
+        Dim dialog = OpenDialog(main.b_accountSetting, Function() MyProject.Forms.accountSetting)
         Run(Sub()
                 dialog.t_uid.Text = "a123456789"
                 dialog.t_uidPassword.Text = "pass1234"
@@ -38,9 +44,8 @@ Public Class AccountSettingTests
         Assert.Equal(2, Read(Function() main.soundSetInfo.SoundSet))
         Run(Sub() dialog.b_close.PerformClick())
 
-        Press(main.b_accountSetting)
-        dialog = Read(Function() MyProject.Forms.accountSetting)
-        WaitFor(Function() dialog.Visible AndAlso dialog.t_uidPassword.Text = "pass1234" AndAlso dialog.t_ekeyPwd.Text = "ekey5678" AndAlso dialog.rbSound3.Checked)
+        dialog = OpenDialog(main.b_accountSetting, Function() MyProject.Forms.accountSetting)
+        WaitFor(Function() dialog.t_uidPassword.Text = "pass1234" AndAlso dialog.t_ekeyPwd.Text = "ekey5678" AndAlso dialog.rbSound3.Checked)
         Dim notWav = StartupFile("system", "sound.mp3")
         File.WriteAllText(notWav, "")
         Run(Sub()
@@ -59,9 +64,7 @@ Public Class SignalSettingTests
     <Fact>
     Public Sub SignalSettingsRoundTripAndShowTheLimit()
         Dim main = Open("demo", "demo123")
-        Press(main.b_advise)
-        Dim dialog = Read(Function() MyProject.Forms.signalSetting)
-        WaitFor(Function() dialog.Visible)
+        Dim dialog = OpenDialog(main.b_advise, Function() MyProject.Forms.signalSetting)
         Run(Sub()
                 dialog.NumericUpDown1.Value = 3
                 dialog.chkMaxBuyIn.Checked = True
@@ -74,9 +77,8 @@ Public Class SignalSettingTests
         Assert.Contains("<FIMTX>0</FIMTX>", Saved("orderSetting.xml"))
         WaitFor(Function() dialog.IsDisposed)
 
-        Press(main.b_advise)
-        dialog = Read(Function() MyProject.Forms.signalSetting)
-        WaitFor(Function() dialog.Visible AndAlso dialog.NumericUpDown1.Value = 3 AndAlso dialog.nudMaxBuyIn.Value = 7 AndAlso Not dialog.c_FIMTX.Checked)
+        dialog = OpenDialog(main.b_advise, Function() MyProject.Forms.signalSetting)
+        WaitFor(Function() dialog.NumericUpDown1.Value = 3 AndAlso dialog.nudMaxBuyIn.Value = 7 AndAlso Not dialog.c_FIMTX.Checked)
     End Sub
 End Class
 
@@ -87,9 +89,7 @@ Public Class SmsSettingTests
     <Fact>
     Public Sub SmsSettingsRoundTrip()
         Dim main = Open("demo", "demo123")
-        Press(main.b_smsSetting)
-        Dim dialog = Read(Function() MyProject.Forms.smsSettingForm)
-        WaitFor(Function() dialog.Visible)
+        Dim dialog = OpenDialog(main.b_smsSetting, Function() MyProject.Forms.smsSettingForm)
         Run(Sub()
                 dialog.CheckBox1.Checked = True
                 dialog.smsAccount.Text = "signal"
@@ -102,9 +102,8 @@ Public Class SmsSettingTests
         Assert.DoesNotContain("sms1234", Saved("smsSetting.xml"))
         WaitFor(Function() dialog.IsDisposed)
 
-        Press(main.b_smsSetting)
-        dialog = Read(Function() MyProject.Forms.smsSettingForm)
-        WaitFor(Function() dialog.Visible AndAlso dialog.CheckBox1.Checked AndAlso dialog.smsPasswd.Text = "sms1234" AndAlso dialog.smsPhone.Text = "0912345678")
+        dialog = OpenDialog(main.b_smsSetting, Function() MyProject.Forms.smsSettingForm)
+        WaitFor(Function() dialog.CheckBox1.Checked AndAlso dialog.smsPasswd.Text = "sms1234" AndAlso dialog.smsPhone.Text = "0912345678")
     End Sub
 End Class
 
