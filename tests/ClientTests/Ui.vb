@@ -27,16 +27,24 @@ Public Module Ui
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
                                 AddHandler Application.ThreadException, Sub(o, e) Errors.Add(e.Exception.ToString())
-                                host = New Form()
-                                Dim h = host.Handle
-                                ready.Set()
+                                Try
+                                    host = New Form()
+                                    Dim h = host.Handle
+                                Catch ex As Exception
+                                    ' Seen now and then under Xvfb: the thread ends here and the test fails rather than waits.
+                                    Errors.Add(ex.ToString())
+                                    Return
+                                Finally
+                                    ready.Set()
+                                End Try
                                 Application.Run()
                                 host.Dispose()
                             End Sub)
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        ready.WaitOne()
+        ready.WaitOne(60000)
+        Assert.True(host IsNot Nothing AndAlso host.IsHandleCreated, "the UI thread did not start: " & String.Join(" | ", Errors))
     End Sub
 
     Public Sub Run(ByVal action As Action)
