@@ -30,8 +30,7 @@ Public MustInherit Class ApiFixture
     End Function
 
     Protected Function ApiLogin() As iClientII.mainForm
-        Dim main = Open("demo", "demo123")
-        WaitFor(Function() main.systemMessage.Text.Contains("登入成功"))
+        Dim main = LogIn()
         Run(Sub() main.b_loginConcords.PerformClick())
         WaitFor(Function() main.systemMessage.Text.Contains("API 可用下單帳號"))
         Return main

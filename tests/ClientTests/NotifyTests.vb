@@ -40,8 +40,7 @@ Public Class NotifyTests
 
     <Fact>
     Public Sub FollowedSignalsAreSentBySmsAndMail()
-        Dim main = Open("demo", "demo123")
-        WaitFor(Function() main.systemMessage.Text.Contains("登入成功"))
+        Dim main = LogIn()
         server.Command("signal 王老師 B TXF 2 23000")
         WaitFor(Function() Received("SmsGateway").Contains("0912345678|王老師 買進 台指期 202612 2口 23000") AndAlso Received("MailServer").Contains("To: to@example.com"))
 

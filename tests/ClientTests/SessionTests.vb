@@ -26,6 +26,13 @@ Public MustInherit Class SessionFixture
                         Return form
                     End Function)
     End Function
+
+    ''' <summary>Opens the main window for demo and waits for the server's login to finish.</summary>
+    Protected Function LogIn() As iClientII.mainForm
+        Dim main = Open("demo", "demo123")
+        WaitFor(Function() main.systemMessage.Text.Contains("登入成功"))
+        Return main
+    End Function
 End Class
 
 ''' <summary>J2: a tip arrives as a paged box.</summary>
@@ -34,8 +41,7 @@ Public Class SessionTipTests
 
     <Fact>
     Public Sub TipShowsAsABox()
-        Dim main = Open("demo", "demo123")
-        WaitFor(Function() main.systemMessage.Text.Contains("登入成功"))
+        LogIn()
         server.Command("tip 今日盤勢偏多")
         Assert.Contains("[ 第1 / 1頁 ]", WaitForMessageBox())
     End Sub
@@ -58,8 +64,7 @@ Public Class SessionForcedLoginTests
 
     <Fact>
     Public Sub ForcedLoginLogsTheFirstWindowOut()
-        Dim first = Open("demo", "demo123")
-        WaitFor(Function() first.systemMessage.Text.Contains("登入成功"))
+        LogIn()
         Dim second = Open("demo", "demo123", False)
         Assert.Contains("強制登入", WaitForMessageBox())
         Assert.Equal("已被強制登出", WaitForMessageBox())
@@ -114,8 +119,7 @@ Public Class SignalTests
 
     <Fact>
     Public Sub SignalsAreNettedAgainstThePosition()
-        Dim main = Open("demo", "demo123")
-        WaitFor(Function() main.systemMessage.Text.Contains("登入成功"))
+        Dim main = LogIn()
         Follow(main, "B TXF 2 23000", "王老師 > 買進，商品：TXF 口數：2 價位：23000", "買2")
         Follow(main, "B TXF 5 23010", "王老師 > 加碼，買進商品：TXF口數：3 價位：23010", "買5")
         Follow(main, "B TXF 1 23020", "王老師 > 減碼，賣出商品：TXF口數：4 價位：23020", "買1")

@@ -17,6 +17,12 @@ Public MustInherit Class DialogFixture
         Return form
     End Function
 
+    ''' <summary>Presses a dialog's save button and closes its 儲存成功 box.</summary>
+    Protected Shared Sub Save(ByVal button As Button)
+        Press(button)
+        Assert.Equal("儲存成功", WaitForMessageBox())
+    End Sub
+
     Protected Shared Function Saved(ByVal file As String) As String
         Return IO.File.ReadAllText(StartupFile("system", file))
     End Function
@@ -37,8 +43,7 @@ Public Class AccountSettingTests
                 dialog.rbSound3.Checked = True
                 dialog.chkOpenSound.Checked = True
             End Sub)
-        Press(dialog.b_save)
-        Assert.Equal("儲存成功", WaitForMessageBox())
+        Save(dialog.b_save)
         Assert.Contains("<uid>A123456789</uid>", Saved("accountSetting.xml"))
         Assert.DoesNotContain("pass1234", Saved("accountSetting.xml"))
         Assert.Equal(2, Read(Function() main.soundSetInfo.SoundSet))
@@ -71,8 +76,7 @@ Public Class SignalSettingTests
                 dialog.nudMaxBuyIn.Value = 7
                 dialog.c_FIMTX.Checked = False
             End Sub)
-        Press(dialog.b_save)
-        Assert.Equal("儲存成功", WaitForMessageBox())
+        Save(dialog.b_save)
         WaitFor(Function() main.PanelMaxBuyIn.Visible AndAlso main.lblMaxBuy.Text = "7")
         Assert.Contains("<FIMTX>0</FIMTX>", Saved("orderSetting.xml"))
         WaitFor(Function() dialog.IsDisposed)
@@ -96,8 +100,7 @@ Public Class SmsSettingTests
                 dialog.smsPasswd.Text = "sms1234"
                 dialog.smsPhone.Text = "0912345678"
             End Sub)
-        Press(dialog.saveGmail)
-        Assert.Equal("儲存成功", WaitForMessageBox())
+        Save(dialog.saveGmail)
         Assert.Contains("<smsFlag>1</smsFlag>", Saved("smsSetting.xml"))
         Assert.DoesNotContain("sms1234", Saved("smsSetting.xml"))
         WaitFor(Function() dialog.IsDisposed)
@@ -117,8 +120,7 @@ Public Class WindowTests
         File.WriteAllText(StartupFile("system", "setting.txt"), "1,0")
         File.Delete(StartupFile("system", "SoundSet.txt"))
         Dim today = Date.Now.Year & "-" & Date.Now.Month & "-" & Date.Now.Day & ".txt"
-        Dim main = Open("demo", "demo123")
-        WaitFor(Function() main.systemMessage.Text.Contains("登入成功"))
+        Dim main = LogIn()
         WaitFor(Function() main.runMessage.Visible)
         WaitFor(Function() Not main.runMessage.Visible)
 

@@ -10,18 +10,16 @@ run_class() {
   pkill -f "TestHostNetFramework/testhost" || true
   return $rc
 }
-failed=0
 passes=0
 fails=0
 for class in $(grep -ho "^Public Class [A-Za-z]*Tests" tests/ClientTests/*.vb | awk '{print $3}' | sort); do
-  # Mono's forms are touched from the client's socket threads, which now and then stalls a run: such a class
-  # is stopped after two and a half minutes and run once more, and a test host left behind is ended before the next class.
+  # Now and then a test host cannot open Xvfb's display: a class that fails or stalls (stopped after two and a half
+  # minutes) is run once more, and a test host left behind is ended before the next class.
   if run_class "$class" || run_class "$class"; then
     passes=$((passes + 1))
   else
     fails=$((fails + 1))
-    failed=1
   fi
 done
 echo "classes: $passes passed, $fails failed"
-exit $failed
+[ "$fails" -eq 0 ]
