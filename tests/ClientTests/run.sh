@@ -5,16 +5,19 @@ set -u
 cd "$(dirname "$0")/../.."
 dotnet build iClient.slnx || exit 1
 run_class() {
-  timeout 150 dotnet test tests/ClientTests/ClientTests.vbproj --no-build --filter "FullyQualifiedName~ClientTests.$1."
+  # In a process group of its own, so that what this run started, and nothing else, is ended afterwards.
+  setsid timeout 150 dotnet test tests/ClientTests/ClientTests.vbproj --no-build --filter "FullyQualifiedName~ClientTests.$1." &
+  local group=$!
+  wait "$group"
   local rc=$?
-  pkill -f "TestHostNetFramework/testhost" || true
+  kill -- "-$group" 2>/dev/null || true
   return $rc
 }
 passes=0
 fails=0
 for class in $(grep -ho "^Public Class [A-Za-z]*Tests" tests/ClientTests/*.vb | awk '{print $3}' | sort); do
   # Now and then a test host cannot open Xvfb's display: a class that fails or stalls (stopped after two and a half
-  # minutes) is run once more, and a test host left behind is ended before the next class.
+  # minutes) is run once more, and a test host it left behind is ended before the next class.
   if run_class "$class" || run_class "$class"; then
     passes=$((passes + 1))
   else
