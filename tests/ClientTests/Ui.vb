@@ -73,9 +73,9 @@ Public Module Ui
         Assert.True(Read(condition), "condition not met in time; open: " & Read(Function() String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name & ":" & f.Controls.OfType(Of TextBox).Select(Function(t) t.Text).FirstOrDefault()))) & "; errors: " & String.Join(" | ", Errors))
     End Sub
 
-    ''' <summary>Closes the open message boxes and returns their texts.</summary>
     Private ReadOnly answered As New HashSet(Of Form)
 
+    ''' <summary>Closes the open message boxes and returns their texts.</summary>
     Public Function CloseMessageBoxes() As List(Of String)
         Return Read(Function()
                         Dim texts As New List(Of String)
