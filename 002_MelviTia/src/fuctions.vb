@@ -13,16 +13,19 @@ Public Class fuctions
 
     Dim localUpdateInfo As UpdateInfo
     Dim updateInfo As UpdateInfo
+    ' Set while a download runs until its completion handler has run, and once any download fails.
+    Dim blnDownloading As Boolean
+    Dim blnDownloadFailed As Boolean
 
     Sub CheckProcessVersion()
         Try
             Dim blnNewVersion As Boolean = False
             Form1.lstUpdateInfo.Items.Add("檢查程式版本...")
 
-            Dim rFs As New FileStream(Application.StartupPath & "\UpdateInfo.xml", FileMode.Open, FileAccess.Read)
             Dim xmlSerial As New XmlSerializer(GetType(UpdateInfo))
-            localUpdateInfo = CType(xmlSerial.Deserialize(rFs), UpdateInfo)
-            rFs.Close()
+            Using rFs As New FileStream(Application.StartupPath & "\UpdateInfo.xml", FileMode.Open, FileAccess.Read)
+                localUpdateInfo = CType(xmlSerial.Deserialize(rFs), UpdateInfo)
+            End Using
 
             httpclient = New WebClient
             Dim btXML() As Byte = httpclient.DownloadData(localUpdateInfo.DownloadString & "/UpdateInfo.xml")
@@ -87,17 +90,22 @@ ExitFor:
                     Try
 
                         Form1.lstUpdateInfo.Items.Add("下載更新檔" & sw.FileName & "...")
+                        blnDownloading = True
                         httpclient.DownloadFileAsync(New Uri(downloadString), saveString)
 
                     Catch ex As Exception
                         Form1.lstUpdateInfo.Items.Add("更新檔下載失敗! 請確認網路是否正常，也可能是更新檔無法使用。")
+                        blnDownloading = False
+                        blnDownloadFailed = True
                     End Try
 
                 End If
-                While httpclient.IsBusy
+                While httpclient.IsBusy OrElse blnDownloading
                     Application.DoEvents()
                 End While
             Next
+            ' A failed file keeps the old list, so the next check offers the update again.
+            If blnDownloadFailed Then Exit Sub
             Dim tw As New System.IO.StreamWriter(Application.StartupPath & "\UpdateInfo.xml", False)
             Dim xmlSerial As New XmlSerializer(GetType(UpdateInfo))
             xmlSerial.Serialize(tw, updateInfo)
@@ -119,14 +127,19 @@ ExitFor:
     End Function
 
     Private Sub httpclient_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles httpclient.DownloadFileCompleted
+        blnDownloading = False
         If e.Error IsNot Nothing Then
             Form1.lstUpdateInfo.Items.Add("更新檔下載失敗! 請確認網路是否正常，也可能是更新檔無法使用。")
+            blnDownloadFailed = True
         End If
     End Sub
 
     Private Sub httpclient_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles httpclient.DownloadProgressChanged
-        Form1.ProgressBar1.Maximum = CType(e.TotalBytesToReceive, Int32)
-        Form1.ProgressBar1.Value = CType(e.BytesReceived, Int32)
+        ' A server that sends no length reports a total of -1, which the bar cannot take.
+        If e.TotalBytesToReceive >= e.BytesReceived Then
+            Form1.ProgressBar1.Maximum = CType(e.TotalBytesToReceive, Int32)
+            Form1.ProgressBar1.Value = CType(e.BytesReceived, Int32)
+        End If
         Dim Recept As Single = 0
         Dim CurrentReceived As Single = 0
         Recept = CType((e.BytesReceived / 1024) / 1024, Single)

@@ -68,6 +68,16 @@ Public Class MelviTiaTests
     End Sub
 
     <Fact>
+    Public Sub AFailedDownloadKeepsTheOldList()
+        File.WriteAllText(Path.Combine(served, "UpdateInfo.xml"), UpdateXml("\iClientII.exe|1.01"))
+        Run(Sub() ShowFreshForm1())
+        WaitFor(Function() MyProject.Forms.Form1.btnStart.Enabled)
+        Run(Sub() MyProject.Forms.Form1.btnStart.PerformClick())
+        Assert.DoesNotContain("1.01", File.ReadAllText(StartupFile("UpdateInfo.xml")))
+        Assert.StartsWith("更新檔下載失敗!", Lines().Split(CChar(vbLf)).Last())
+    End Sub
+
+    <Fact>
     Public Sub AnUnreachableServerShowsTheError()
         server.Kill()
         server.WaitForExit()
