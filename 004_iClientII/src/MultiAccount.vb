@@ -20,14 +20,14 @@ Public Class MultiAccount
 
         Else
             Try
-                Dim fs As New System.IO.FileStream(filePath, FileMode.Open, FileAccess.Read)
-                lstAccount = x.Deserialize(fs)
+                Using fs As New System.IO.FileStream(filePath, FileMode.Open, FileAccess.Read)
+                    lstAccount = x.Deserialize(fs)
 
-                BindingSource1.DataSource = lstAccount
-                dgvAccount.DataSource = BindingSource1
-                dgvAccount.AllowUserToAddRows = True
+                    BindingSource1.DataSource = lstAccount
+                    dgvAccount.DataSource = BindingSource1
+                    dgvAccount.AllowUserToAddRows = True
 
-                fs.Dispose()
+                End Using
 
             Catch ex As Exception
                 ex.Message.ToString()
@@ -79,8 +79,9 @@ Public Class MultiAccount
 
     Private Sub dgvAccount_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvAccount.CellMouseClick
         If e.ColumnIndex = 4 AndAlso e.RowIndex >= 0 Then
-            FolderBrowserDialog1.ShowDialog()
-            dgvAccount.Item(e.ColumnIndex, dgvAccount.CurrentRow.Index).Value = FolderBrowserDialog1.SelectedPath()
+            If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
+                dgvAccount.Item(e.ColumnIndex, dgvAccount.CurrentRow.Index).Value = FolderBrowserDialog1.SelectedPath()
+            End If
         End If
     End Sub
 

@@ -152,7 +152,7 @@ Public Class accountSetting
     End Sub
 
     Private Sub btnFileView_Click(sender As System.Object, e As System.EventArgs) Handles btnFileView.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         txtSoundFilePath.Text = OpenFileDialog1.FileName
         Dim fi As New System.IO.FileInfo(txtSoundFilePath.Text)
         If fi.Exists Then

@@ -72,151 +72,153 @@ Partial Public Class mainForm
             Threading.Monitor.Exit(Me)
             Exit Sub
         End If
-        Dim ff As Order = Nothing
+        Try
+            Dim ff As Order = Nothing
 
-        If ord.Transaction = TransactionType.Open Then
-            ' A match is an open record on the same exchange, product, month, call/put and strike
-            ' with a different BS value. Only the first match is used.
-            ff = _order.Where(Function(w) w.FuturesExchangeCode = ord.FuturesExchangeCode AndAlso
-                                  w.ProductCode = ord.ProductCode AndAlso
-                                  w.Month = ord.Month AndAlso
-                                  w.CallPut = ord.CallPut AndAlso
-                                  w.StrikePrice = ord.StrikePrice AndAlso
-                                  w.BS <> ord.BS AndAlso
-                                  w.Transaction = TransactionType.Open).FirstOrDefault
-        Else
-            ff = _order.Where(Function(w) w.FuturesExchangeCode = ord.FuturesExchangeCode AndAlso
-                                  w.ProductCode = ord.ProductCode AndAlso
-                                  w.Month = ord.Month AndAlso
-                                  w.CallPut = ord.CallPut AndAlso
-                                  w.StrikePrice = ord.StrikePrice AndAlso
-                                  w.BS <> ord.BS AndAlso
-                                  w.Transaction = TransactionType.Open).FirstOrDefault
-        End If
-
-        ' With no opposite open record, the signal goes out as given, using its own side and size,
-        ' and is then stored as a position.
-        If Object.ReferenceEquals(ff, Nothing) Then
-            '新單
-            Select Case ord.TradeFlag
-                Case TradeType.Buy
-                    ShowTipMsg(ord, "買進", ord.BuyIn)
-
-                    ' The first 12 characters of the time of day give hours to milliseconds, for
-                    ' example "09:30:15.123".
-                    systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 買進，商品：" + ord.ProductCode + " 口數：" + CStr(ord.BuyIn) + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
-                Case TradeType.Sell
-                    ShowTipMsg(ord, "賣出", ord.BuyIn)
-
-                    systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 賣出，商品：" + ord.ProductCode + " 口數：" + CStr(ord.BuyIn) + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
-            End Select
-
-            api_sendOrder(ord.FuturesExchangeCode, ord.ProductCode, ord.Month, ord.Currency, _
-                          IIf(ord.TradeFlag = TradeType.Buy, "B", "S"), ord.BuyIn, ord.SendPrice, ord.Transaction, ord.StrikePrice, ord.CallPut)
-
-            '存入新單
-            _order.Add(ord)
-        Else
-            Dim buyIn As Integer = 0
-            Dim S As String = String.Empty
-            If ord.TradeFlag = TradeType.Cover Then
-                Select Case ff.TradeFlag
-                    Case TradeType.Buy
-
-                        ShowTipMsg(ord, "平倉", ff.BuyIn)
-
-                        systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 平倉，賣出商品：" + ord.ProductCode + "口數：" + CStr(ff.BuyIn) + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
-                        ' A cover sends the held size minus the signal's size on the side opposite
-                        ' the held one. For example, 3 held and a signal of 1 gives 2. The tip and
-                        ' log still show the full held size.
-                        buyIn = ff.BuyIn - ord.BuyIn
-                        S = "S"
-                    Case TradeType.Sell
-                        ShowTipMsg(ord, "平倉", ff.BuyIn)
-
-                        systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 平倉，買進商品：" + ord.ProductCode + "口數：" + CStr(ff.BuyIn) + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
-                        buyIn = ff.BuyIn - ord.BuyIn
-                        S = "B"
-                End Select
-
-                '移除已完成
-                _order.Remove(ff)
+            If ord.Transaction = TransactionType.Open Then
+                ' A match is an open record on the same exchange, product, month, call/put and strike
+                ' with a different BS value. Only the first match is used.
+                ff = _order.Where(Function(w) w.FuturesExchangeCode = ord.FuturesExchangeCode AndAlso
+                                      w.ProductCode = ord.ProductCode AndAlso
+                                      w.Month = ord.Month AndAlso
+                                      w.CallPut = ord.CallPut AndAlso
+                                      w.StrikePrice = ord.StrikePrice AndAlso
+                                      w.BS <> ord.BS AndAlso
+                                      w.Transaction = TransactionType.Open).FirstOrDefault
             Else
-                Select Case ff.TradeFlag
+                ff = _order.Where(Function(w) w.FuturesExchangeCode = ord.FuturesExchangeCode AndAlso
+                                      w.ProductCode = ord.ProductCode AndAlso
+                                      w.Month = ord.Month AndAlso
+                                      w.CallPut = ord.CallPut AndAlso
+                                      w.StrikePrice = ord.StrikePrice AndAlso
+                                      w.BS <> ord.BS AndAlso
+                                      w.Transaction = TransactionType.Open).FirstOrDefault
+            End If
+
+            ' With no opposite open record, the signal goes out as given, using its own side and size,
+            ' and is then stored as a position.
+            If Object.ReferenceEquals(ff, Nothing) Then
+                '新單
+                Select Case ord.TradeFlag
                     Case TradeType.Buy
-                        Select Case ord.TradeFlag
-                            Case TradeType.Buy
-                                ' The signal's size is treated as the target size on the same
-                                ' side, and only the difference is traded. For example, 2 held
-                                ' long with a buy signal of 5 buys 3, and with a buy signal of 1
-                                ' sells 1. Equal sizes send a quantity of 0.
-                                If ord.BuyIn > ff.BuyIn Then
-                                    ShowTipMsg(ord, "加碼，買進", ord.BuyIn - ff.BuyIn)
-                                    systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 加碼，買進商品：" + ord.ProductCode + "口數：" + (ord.BuyIn - ff.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
-                                    buyIn = ord.BuyIn - ff.BuyIn
-                                    S = "B"
-                                Else
-                                    ShowTipMsg(ord, "減碼，賣出", ff.BuyIn - ord.BuyIn)
-                                    systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 減碼，賣出商品：" + ord.ProductCode + "口數：" + (ff.BuyIn - ord.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
-                                    buyIn = ff.BuyIn - ord.BuyIn
-                                    S = "S"
-                                End If
-                            Case TradeType.Sell
+                        ShowTipMsg(ord, "買進", ord.BuyIn)
 
-                                ' A reversal trades the held size plus the new size in one order.
-                                ' For example, 2 long and a sell signal of 3 gives a sell of 5.
-                                ShowTipMsg(ord, "多單翻空，賣出", ff.BuyIn + ord.BuyIn)
-                                systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 多單翻空，賣出，商品：" + ord.ProductCode + "口數：" + (ff.BuyIn + ord.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
-                                buyIn = ff.BuyIn + ord.BuyIn
-                                S = "S"
-                        End Select
+                        ' The first 12 characters of the time of day give hours to milliseconds, for
+                        ' example "09:30:15.123".
+                        systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 買進，商品：" + ord.ProductCode + " 口數：" + CStr(ord.BuyIn) + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
                     Case TradeType.Sell
-                        Select Case ord.TradeFlag
-                            Case TradeType.Buy
+                        ShowTipMsg(ord, "賣出", ord.BuyIn)
 
-                                ShowTipMsg(ord, "空單翻多，買進", ord.BuyIn + ff.BuyIn)
-                                systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 空單翻多，買進，商品：" + ord.ProductCode + "口數：" + (ord.BuyIn + ff.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
-                                buyIn = ord.BuyIn + ff.BuyIn
-                                S = "B"
-                            Case TradeType.Sell
-                                If ord.BuyIn > ff.BuyIn Then
-                                    ShowTipMsg(ord, "加碼，賣出", ord.BuyIn - ff.BuyIn)
-                                    systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 加碼，賣出商品：" + ord.ProductCode + "口數：" + (ord.BuyIn - ff.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
-                                    buyIn = ord.BuyIn - ff.BuyIn
-                                    S = "S"
-                                Else
-                                    ShowTipMsg(ord, "減碼，買進", ff.BuyIn - ord.BuyIn)
-                                    systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 減碼，買進商品：" + ord.ProductCode + "口數：" + (ff.BuyIn - ord.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
-                                    buyIn = ff.BuyIn - ord.BuyIn
-                                    S = "B"
-                                End If
-                        End Select
+                        systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 賣出，商品：" + ord.ProductCode + " 口數：" + CStr(ord.BuyIn) + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
                 End Select
 
-                ' The stored record is overwritten in place so it now describes the position after
-                ' this signal. TradeFlag takes the new side, so after a reversal a long record
-                ' becomes a short one, and BuyIn becomes the signal's size.
-                ff.BuyIn = ord.BuyIn
-                ff.Price = ord.Price
-                ff.OriginalPrice = ord.OriginalPrice
-                ff.SendPrice = ord.SendPrice
-                ff.TradeFlag = ord.TradeFlag
-                ff.RecordTime = ord.RecordTime
-                ff.SourceType = ord.SourceType
+                api_sendOrder(ord.FuturesExchangeCode, ord.ProductCode, ord.Month, ord.Currency, _
+                              IIf(ord.TradeFlag = TradeType.Buy, "B", "S"), ord.BuyIn, ord.SendPrice, ord.Transaction, ord.StrikePrice, ord.CallPut)
+
+                '存入新單
+                _order.Add(ord)
+            Else
+                Dim buyIn As Integer = 0
+                Dim S As String = String.Empty
+                If ord.TradeFlag = TradeType.Cover Then
+                    Select Case ff.TradeFlag
+                        Case TradeType.Buy
+
+                            ShowTipMsg(ord, "平倉", ff.BuyIn)
+
+                            systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 平倉，賣出商品：" + ord.ProductCode + "口數：" + CStr(ff.BuyIn) + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
+                            ' A cover closes the whole held position: it sends the held size on the side
+                            ' opposite the held one, as the tip and log show.
+                            buyIn = ff.BuyIn
+                            S = "S"
+                        Case TradeType.Sell
+                            ShowTipMsg(ord, "平倉", ff.BuyIn)
+
+                            systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 平倉，買進商品：" + ord.ProductCode + "口數：" + CStr(ff.BuyIn) + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
+                            buyIn = ff.BuyIn
+                            S = "B"
+                    End Select
+
+                    '移除已完成
+                    _order.Remove(ff)
+                Else
+                    Select Case ff.TradeFlag
+                        Case TradeType.Buy
+                            Select Case ord.TradeFlag
+                                Case TradeType.Buy
+                                    ' The signal's size is treated as the target size on the same
+                                    ' side, and only the difference is traded. For example, 2 held
+                                    ' long with a buy signal of 5 buys 3, and with a buy signal of 1
+                                    ' sells 1. Equal sizes send a quantity of 0.
+                                    If ord.BuyIn > ff.BuyIn Then
+                                        ShowTipMsg(ord, "加碼，買進", ord.BuyIn - ff.BuyIn)
+                                        systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 加碼，買進商品：" + ord.ProductCode + "口數：" + (ord.BuyIn - ff.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
+                                        buyIn = ord.BuyIn - ff.BuyIn
+                                        S = "B"
+                                    Else
+                                        ShowTipMsg(ord, "減碼，賣出", ff.BuyIn - ord.BuyIn)
+                                        systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 減碼，賣出商品：" + ord.ProductCode + "口數：" + (ff.BuyIn - ord.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
+                                        buyIn = ff.BuyIn - ord.BuyIn
+                                        S = "S"
+                                    End If
+                                Case TradeType.Sell
+
+                                    ' A reversal trades the held size plus the new size in one order.
+                                    ' For example, 2 long and a sell signal of 3 gives a sell of 5.
+                                    ShowTipMsg(ord, "多單翻空，賣出", ff.BuyIn + ord.BuyIn)
+                                    systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 多單翻空，賣出，商品：" + ord.ProductCode + "口數：" + (ff.BuyIn + ord.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
+                                    buyIn = ff.BuyIn + ord.BuyIn
+                                    S = "S"
+                            End Select
+                        Case TradeType.Sell
+                            Select Case ord.TradeFlag
+                                Case TradeType.Buy
+
+                                    ShowTipMsg(ord, "空單翻多，買進", ord.BuyIn + ff.BuyIn)
+                                    systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 空單翻多，買進，商品：" + ord.ProductCode + "口數：" + (ord.BuyIn + ff.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
+                                    buyIn = ord.BuyIn + ff.BuyIn
+                                    S = "B"
+                                Case TradeType.Sell
+                                    If ord.BuyIn > ff.BuyIn Then
+                                        ShowTipMsg(ord, "加碼，賣出", ord.BuyIn - ff.BuyIn)
+                                        systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 加碼，賣出商品：" + ord.ProductCode + "口數：" + (ord.BuyIn - ff.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
+                                        buyIn = ord.BuyIn - ff.BuyIn
+                                        S = "S"
+                                    Else
+                                        ShowTipMsg(ord, "減碼，買進", ff.BuyIn - ord.BuyIn)
+                                        systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " " + ord.ExpertName + " > 減碼，買進商品：" + ord.ProductCode + "口數：" + (ff.BuyIn - ord.BuyIn).ToString() + " 價位：" + CStr(ord.SendPrice) + vbCrLf)
+                                        buyIn = ff.BuyIn - ord.BuyIn
+                                        S = "B"
+                                    End If
+                            End Select
+                    End Select
+
+                    ' The stored record is overwritten in place so it now describes the position after
+                    ' this signal. TradeFlag takes the new side, so after a reversal a long record
+                    ' becomes a short one, and BuyIn becomes the signal's size.
+                    ff.BuyIn = ord.BuyIn
+                    ff.Price = ord.Price
+                    ff.OriginalPrice = ord.OriginalPrice
+                    ff.SendPrice = ord.SendPrice
+                    ff.TradeFlag = ord.TradeFlag
+                    ff.RecordTime = ord.RecordTime
+                    ff.SourceType = ord.SourceType
+                End If
+
+
+                ' S and buyIn hold the net side and size worked out above. If no case matched, S stays
+                ' empty and buyIn stays 0.
+                api_sendOrder(ord.FuturesExchangeCode, ord.ProductCode, ord.Month, ord.Currency, _
+                              S, buyIn, ord.SendPrice, ord.Transaction, ord.StrikePrice, ord.CallPut)
             End If
 
 
-            ' S and buyIn hold the net side and size worked out above. If no case matched, S stays
-            ' empty and buyIn stays 0.
-            api_sendOrder(ord.FuturesExchangeCode, ord.ProductCode, ord.Month, ord.Currency, _
-                          S, buyIn, ord.SendPrice, ord.Transaction, ord.StrikePrice, ord.CallPut)
-        End If
-
-
-        ' The grid is redrawn while the lock is still held, so it shows the list as this signal
-        ' left it.
-        updateDGV()
-        Threading.Monitor.Exit(Me)
+            ' The grid is redrawn while the lock is still held, so it shows the list as this signal
+            ' left it.
+            updateDGV()
+        Finally
+            Threading.Monitor.Exit(Me)
+        End Try
     End Sub
 
     ''' <summary>

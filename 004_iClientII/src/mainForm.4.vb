@@ -141,21 +141,24 @@ Partial Public Class mainForm
         Control.CheckForIllegalCrossThreadCalls = False
         While (True)
             Try
-                For i As Integer = 0 To DataGridView1.Rows.Count - 1
-                    For j As Integer = 0 To _commodity.Count - 1
-                        If DataGridView1(2, i).Value = _commodity(j).ProductName And DataGridView1(3, i).Value = _commodity(j).Month Then
-                            If _commodityPrice(j) = 0 Then
-                                Continue For
-                            End If
-                            DataGridView1(8, i).Value = _commodityPrice(j)
-                            If DataGridView1(4, i).Value = "買" Then
-                                DataGridView1(9, i).Value = Math.Round((DataGridView1(8, i).Value - DataGridView1(7, i).Value) * DataGridView1(5, i).Value, 2) * _commodity(j).PointPrice / _commodity(j).TickUnit
-                            Else
-                                DataGridView1(9, i).Value = Math.Round((DataGridView1(7, i).Value - DataGridView1(8, i).Value) * DataGridView1(5, i).Value, 2) * _commodity(j).PointPrice / _commodity(j).TickUnit
-                            End If
-                        End If
-                    Next
-                Next
+                ' The grid is read and written on the UI thread, which also rebuilds it in updateDGV.
+                Me.Invoke(New Action(Sub()
+                                         For i As Integer = 0 To DataGridView1.Rows.Count - 1
+                                             For j As Integer = 0 To _commodity.Count - 1
+                                                 If DataGridView1(2, i).Value = _commodity(j).ProductName And DataGridView1(3, i).Value = _commodity(j).Month Then
+                                                     If _commodityPrice(j) = 0 Then
+                                                         Continue For
+                                                     End If
+                                                     DataGridView1(8, i).Value = _commodityPrice(j)
+                                                     If DataGridView1(4, i).Value = "買" Then
+                                                         DataGridView1(9, i).Value = Math.Round((DataGridView1(8, i).Value - DataGridView1(7, i).Value) * DataGridView1(5, i).Value, 2) * _commodity(j).PointPrice / _commodity(j).TickUnit
+                                                     Else
+                                                         DataGridView1(9, i).Value = Math.Round((DataGridView1(7, i).Value - DataGridView1(8, i).Value) * DataGridView1(5, i).Value, 2) * _commodity(j).PointPrice / _commodity(j).TickUnit
+                                                     End If
+                                                 End If
+                                             Next
+                                         Next
+                                     End Sub))
             Catch ex As Exception
             End Try
             Threading.Thread.Sleep(2000)
@@ -314,6 +317,7 @@ Partial Public Class mainForm
             ResTxt = Str.ReadToEnd
             Exit Do
         Loop
+        Res.Close()
         SMSGetWebTxt = ResTxt
     End Function
     Private Sub b_loginConcords_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_loginConcords.MouseHover

@@ -85,7 +85,10 @@ Partial Public Class mainForm
                     ' TimeOfDay.ToString gives "09:05:03.1234567", and the first 12 characters
                     ' give "09:05:03.123".
                     systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString.Substring(0, 12) & " [ERR] 登入失敗" & vbCrLf)
-                    _apiLoginFlag = 0
+                    ' The flag stays as api_login left it: 0 unless its Login succeeded before the failure,
+                    ' so a session that is logged in can still be logged out. The button it greyed out is
+                    ' usable again.
+                    b_loginConcords.Enabled = True
 
                 End Try
 
@@ -554,8 +557,9 @@ Partial Public Class mainForm
             ' A missing file leaves lstAccount as it was, possibly Nothing, which the
             ' multi-account senders check for.
             If multiAccountFile.Exists Then
-                Dim fileStream = New System.IO.FileStream(Application.StartupPath & "\system\multiAccount.xml", IO.FileMode.Open, IO.FileAccess.Read)
-                lstAccount = CType(ser.Deserialize(fileStream), List(Of Account))
+                Using fileStream = New System.IO.FileStream(Application.StartupPath & "\system\multiAccount.xml", IO.FileMode.Open, IO.FileAccess.Read)
+                    lstAccount = CType(ser.Deserialize(fileStream), List(Of Account))
+                End Using
             End If
         Catch ex As Exception
             systemMessage.AppendText("讀取多帳號設定檔時發生錯誤，發生原因(ex)" & ex.Message.ToString())
@@ -612,9 +616,10 @@ Partial Public Class mainForm
             Dim optionTickUnitFile = New System.IO.FileInfo(Application.StartupPath & "\" & "OptionTickUnit.txt")
 
             If optionTickUnitFile.Exists Then
-                Dim sr As StreamReader = New StreamReader(optionTickUnitFile.FullName)
-                Dim optionTickUnitJson As String = sr.ReadToEnd
-                lstOptionTickUnit = JsonConvert.DeserializeObject(Of List(Of OptionTickUnit))(optionTickUnitJson)
+                Using sr As StreamReader = New StreamReader(optionTickUnitFile.FullName)
+                    Dim optionTickUnitJson As String = sr.ReadToEnd
+                    lstOptionTickUnit = JsonConvert.DeserializeObject(Of List(Of OptionTickUnit))(optionTickUnitJson)
+                End Using
             End If
 
         Catch ex As Exception

@@ -83,7 +83,8 @@ Partial Public Class mainForm
         End If
         Try
             For Each ac As Account In lstAccount
-                ' This loop does not read chkBox, so every account in the list gets an order.
+                ' Only the ticked accounts get an order, as in the other multi-account senders.
+                If Not ac.chkBox Then Continue For
                 If recordBuyIn(m_odqty * ac.multiple) = False Then
                     Return
                 End If

@@ -14,6 +14,12 @@ Public MustInherit Class ApiFixture
             "</uidPassword><concordFirm>F001</concordFirm><concordAccount>1234567</concordAccount><ekeyLoc>" & StartupFile("cert") & "</ekeyLoc><ekeyPwd>" & encode.Encrypt("1234") & "</ekeyPwd></accountSetting>")
     End Sub
 
+    ''' <summary>An extra account (B223456789 trades F001 7654321 three times over), not ticked.</summary>
+    Protected Shared Sub SaveExtraAccount()
+        File.WriteAllText(StartupFile("system", "multiAccount.xml"), "<ArrayOfAccount><Account><chkBox>false</chkBox><branchCompanyCode>F001</branchCompanyCode><accountCode>7654321</accountCode>" &
+            "<voucherPassWord>pass5678</voucherPassWord><voucherPath>" & StartupFile("cert") & "</voucherPath><idCardNumbers>B223456789</idCardNumbers><multiple>3</multiple></Account></ArrayOfAccount>")
+    End Sub
+
     ''' <summary>Orders go out without asking, slipped by 2 ticks; orderSetting holds FITX|FIMTX|Option|Other|turnOption|turnStrike|turnCallPut.</summary>
     Protected Shared Sub SaveSignalSetting(ByVal market As String, ByVal power As Integer, ByVal maxBuyIn As Integer, ByVal orderSetting As String)
         iClientII.Settings.Default.RecordDate = Date.MinValue
@@ -78,7 +84,10 @@ Public Class ApiOrderTests
     End Sub
 End Class
 
-''' <summary>J6: market orders, the followed-product switches, futures turned into options, and HKF's limit price.</summary>
+''' <summary>
+''' J6: market orders, the followed-product switches, futures turned into options, HKF's limit price, a cover that
+''' closes the whole position, and no copy for an extra account that is not ticked.
+''' </summary>
 Public Class ApiOrderRuleTests
     Inherits ApiFixture
 
@@ -86,12 +95,16 @@ Public Class ApiOrderRuleTests
     Public Sub OrdersFollowTheOrderSettings()
         SaveAccountSetting("pass1234")
         SaveSignalSetting("MKT", 1, 0, "1|0|1|1|1|23000|0")
+        SaveExtraAccount()
         Dim main = ApiLogin()
         server.Command("signal 王老師 B MXF 1 23000")
         server.Command("signal 王老師 B TXF 1 23000")
         WaitFor(Function() main.systemMessage.Text.Contains("期貨單轉選擇權 賣出 履約價：23000 Put") AndAlso Reports(main.DataGridView2) = "TXO-23000-P|S|1|0")
         server.Command("signal 王老師 B HSI 1 18000")
         WaitFor(Function() Reports(main.DataGridView2) = "TXO-23000-P|S|1|0;HSI|B|1|18002")
+        server.Command("signal 王老師 C HSI 1 18010")
+        WaitFor(Function() Reports(main.DataGridView2) = "TXO-23000-P|S|1|0;HSI|B|1|18002;HSI|S|1|18008")
+        Assert.DoesNotContain("7002", Read(Function() main.systemMessage.Text))
     End Sub
 End Class
 
@@ -113,7 +126,10 @@ Public Class ApiAutoLoginTests
     End Sub
 End Class
 
-''' <summary>J13: MultiAccount refuses an empty field, registers an enabled account's certificate, and the account then follows signals.</summary>
+''' <summary>
+''' J13: MultiAccount keeps the certificate folder when its folder pick is cancelled, refuses an empty field, registers
+''' an enabled account's certificate, and the account then follows signals.
+''' </summary>
 Public Class MultiAccountTests
     Inherits ApiFixture
 
@@ -121,13 +137,17 @@ Public Class MultiAccountTests
     Public Sub AnEnabledAccountIsRegisteredAndFollowsSignals()
         SaveAccountSetting("pass1234")
         SaveSignalSetting("LMT", 1, 0, "1|1|1|1|0|0|0")
-        File.WriteAllText(StartupFile("system", "multiAccount.xml"), "<ArrayOfAccount><Account><chkBox>false</chkBox><branchCompanyCode>F001</branchCompanyCode><accountCode>7654321</accountCode>" &
-            "<voucherPassWord>pass5678</voucherPassWord><voucherPath>" & StartupFile("cert") & "</voucherPath><idCardNumbers>B223456789</idCardNumbers><multiple>3</multiple></Account></ArrayOfAccount>")
+        SaveExtraAccount()
         Dim main = ApiLogin()
         Run(Sub() main.BeginInvoke(New Action(AddressOf main.b_MultiAccount.PerformClick)))
         Dim dialog = Read(Function() iClientII.My.MyProject.Forms.MultiAccount)
         WaitFor(Function() dialog.Visible AndAlso dialog.dgvAccount.Rows.Count = 2)
         Assert.Equal("********", Read(Function() dialog.dgvAccount.Rows(0).Cells(3).FormattedValue))
+        Run(Sub()
+                Dim mouseClick = GetType(DataGridView).GetMethod("OnCellMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                dialog.BeginInvoke(New Action(Sub() mouseClick.Invoke(dialog.dgvAccount, {New DataGridViewCellMouseEventArgs(4, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})))
+            End Sub)
+        CancelFileDialog()
         Run(Sub()
                 dialog.dgvAccount.Rows(0).Cells(1).Value = " "
                 dialog.BeginInvoke(New Action(AddressOf dialog.b_save.PerformClick))

@@ -103,6 +103,17 @@ Public Module Ui
         Return Nothing
     End Function
 
+    ''' <summary>Waits for a file or folder dialog, presses its Cancel and waits until it has closed.</summary>
+    Public Sub CancelFileDialog()
+        Dim isOpen As Func(Of Boolean) = Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name = "DialogForm")
+        WaitFor(isOpen)
+        Run(Sub()
+                Dim dialog = Application.OpenForms.Cast(Of Form).First(Function(f) f.GetType().Name = "DialogForm")
+                dialog.BeginInvoke(New Action(Sub() dialog.DialogResult = DialogResult.Cancel))
+            End Sub)
+        WaitFor(Function() Not isOpen())
+    End Sub
+
     Public Function StartupFile(ByVal ParamArray parts As String()) As String
         Return Path.Combine({Application.StartupPath}.Concat(parts).ToArray())
     End Function

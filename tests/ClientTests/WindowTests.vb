@@ -28,7 +28,10 @@ Public MustInherit Class DialogFixture
     End Function
 End Class
 
-''' <summary>J9: the account dialog saves the API account with encrypted passwords and the sound choice, and shows them again.</summary>
+''' <summary>
+''' J9: the account dialog saves the API account with encrypted passwords and the sound choice, and shows them again;
+''' a cancelled file pick keeps the sound file.
+''' </summary>
 Public Class AccountSettingTests
     Inherits DialogFixture
 
@@ -57,6 +60,8 @@ Public Class AccountSettingTests
                 dialog.rbSound5.Checked = True
                 dialog.txtSoundFilePath.Text = notWav
             End Sub)
+        Press(dialog.btnFileView)
+        CancelFileDialog()
         Press(dialog.btnPlay)
         Assert.Equal("檔案格式錯誤!", WaitForMessageBox())
     End Sub
