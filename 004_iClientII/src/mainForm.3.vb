@@ -408,6 +408,7 @@ Partial Public Class mainForm
             ' The page is decoded as Big5. GetWebTxt2 is the same but decodes UTF-8.
             Dim swGet As StreamReader = New StreamReader(resGet, System.Text.Encoding.GetEncoding("BIG5"))
             strRtn = swGet.ReadToEnd()
+            swGet.Close()
         Catch ex As Exception
             ' Callers detect failure by the literal text "connectError". A page whose body is
             ' exactly that text looks the same.
@@ -427,6 +428,7 @@ Partial Public Class mainForm
             Dim resGet As Stream = reqGet.GetResponse().GetResponseStream()
             Dim swGet As StreamReader = New StreamReader(resGet, System.Text.Encoding.GetEncoding("UTF-8"))
             strRtn = swGet.ReadToEnd()
+            swGet.Close()
         Catch ex As Exception
             strRtn = "connectError"
         End Try

@@ -76,7 +76,7 @@ Partial Public Class mainForm
         DataGridView3.Columns.Add("", "口數")
         DataGridView3.Columns.Add("", "價格")
         DataGridView3.Columns.Add("", "交易所")
-        DataGridView3.Columns(0).Width = DataGridView2.Width * 0.1
+        DataGridView3.Columns(0).Width = DataGridView3.Width * 0.1
         DataGridView3.Columns(1).Width = DataGridView3.Width * 0.17
         DataGridView3.Columns(2).Width = DataGridView3.Width * 0.09
         DataGridView3.Columns(3).Width = DataGridView3.Width * 0.12
@@ -299,6 +299,9 @@ Partial Public Class mainForm
         Catch ex As Exception
             Dim errMessage() As String = ex.ToString.Split(vbCr)
             systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString.Substring(0, 12) & " [ERR38] " & errMessage(0) & vbCrLf)
+        Finally
+            server.Dispose()
+            mail.Dispose()
         End Try
     End Sub
     Private Function SMSGetWebTxt(ByVal StrUrl As String) As String
