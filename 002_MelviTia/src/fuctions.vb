@@ -100,7 +100,7 @@ ExitFor:
                     End Try
 
                 End If
-                While httpclient.IsBusy OrElse blnDownloading
+                While blnDownloading
                     Application.DoEvents()
                 End While
             Next
