@@ -89,7 +89,7 @@ Public Class MelviTiaTests
     Public Sub AnEntryOutsideAppIsRefused()
         File.WriteAllText(Path.Combine(served, "UpdateInfo.xml"), UpdateXml("\..\outside.txt|1.00"))
         File.WriteAllText(Path.Combine(served, "outside.txt"), "outside")
-        Dim updater As New MelviTia.fuctions
+        Dim updater As New MelviTia.AutoUpdater
         Run(Sub()
                 updater.CheckProcessVersion()
                 updater.CheckForUpdates()

@@ -6,7 +6,7 @@ Imports System.Diagnostics
 Imports System.IO
 Imports System.Xml
 Imports System.Xml.Serialization
-Public Class fuctions
+Public Class AutoUpdater
 
     Public WithEvents httpclient As Net.WebClient
     Public WithEvents archiver As ComponentAce.Compression.ZipForge.ZipForge
