@@ -43,7 +43,7 @@ Public MustInherit Class ApiFixture
     End Function
 End Class
 
-''' <summary>J5: the API button logs in and out; a refused login and missing settings give their messages.</summary>
+''' <summary>The API button logs in and out; a refused login and missing settings give their messages.</summary>
 Public Class ApiLoginTests
     Inherits ApiFixture
 
@@ -64,7 +64,7 @@ Public Class ApiLoginTests
     End Sub
 End Class
 
-''' <summary>J6, J7: a followed signal places the slipped order, its reports fill tabs 2 and 3, and the daily limit stops the next.</summary>
+''' <summary>A followed signal places the slipped order, its reports fill tabs 2 and 3, and the daily limit stops the next.</summary>
 Public Class ApiOrderTests
     Inherits ApiFixture
 
@@ -85,7 +85,7 @@ Public Class ApiOrderTests
 End Class
 
 ''' <summary>
-''' J6: market orders, the followed-product switches, futures turned into options, HKF's limit price, a cover that
+''' Market orders, the followed-product switches, futures turned into options, HKF's limit price, a cover that
 ''' closes the whole position, and no copy for an extra account that is not ticked.
 ''' </summary>
 Public Class ApiOrderRuleTests
@@ -108,7 +108,7 @@ Public Class ApiOrderRuleTests
     End Sub
 End Class
 
-''' <summary>J8: with auto-login the API logs in as the window opens, and the retry timer logs in again once the session ends.</summary>
+''' <summary>With auto-login the API logs in as the window opens, and the retry timer logs in again once the session ends.</summary>
 Public Class ApiAutoLoginTests
     Inherits ApiFixture
 
@@ -127,7 +127,7 @@ Public Class ApiAutoLoginTests
 End Class
 
 ''' <summary>
-''' J13: MultiAccount keeps the certificate folder when its folder pick is cancelled, refuses an empty field, registers
+''' MultiAccount keeps the certificate folder when its folder pick is cancelled, refuses an empty field, registers
 ''' an enabled account's certificate, and the account then follows signals.
 ''' </summary>
 Public Class MultiAccountTests

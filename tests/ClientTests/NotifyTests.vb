@@ -1,5 +1,5 @@
 ''' <summary>
-''' J12: a followed signal goes out by SMS and e-mail to the stand-ins (stubs/SmsGateway through http_proxy, and
+''' A followed signal goes out by SMS and e-mail to the stand-ins (stubs/SmsGateway through http_proxy, and
 ''' stubs/MailServer on the mail host that stubs/MailServer/trust.sh pointed at this machine).
 ''' </summary>
 Public Class NotifyTests

@@ -35,7 +35,7 @@ Public MustInherit Class SessionFixture
     End Function
 End Class
 
-''' <summary>J2: a tip arrives as a paged box.</summary>
+''' <summary>A tip arrives as a paged box.</summary>
 Public Class SessionTipTests
     Inherits SessionFixture
 
@@ -47,7 +47,7 @@ Public Class SessionTipTests
     End Sub
 End Class
 
-''' <summary>J2: a wrong password is refused.</summary>
+''' <summary>A wrong password is refused.</summary>
 Public Class SessionRefusedTests
     Inherits SessionFixture
 
@@ -58,7 +58,7 @@ Public Class SessionRefusedTests
     End Sub
 End Class
 
-''' <summary>J2: a second login of the same account is offered the forced login, which logs the first one out.</summary>
+''' <summary>A second login of the same account is offered the forced login, which logs the first one out.</summary>
 Public Class SessionForcedLoginTests
     Inherits SessionFixture
 
@@ -82,7 +82,7 @@ Public Class SocketClientTests
 End Class
 
 ''' <summary>
-''' J4: the expert holds a TXF buy and an MXF sell when the client logs in; the quote file (the DDE stand-in's server)
+''' The expert holds a TXF buy and an MXF sell when the client logs in; the quote file (the DDE stand-in's server)
 ''' prices them, and the grid's price and profit/loss follow a changed quote.
 ''' </summary>
 Public Class PriceTests
@@ -107,7 +107,7 @@ Public Class PriceTests
     End Sub
 End Class
 
-''' <summary>J3: followed signals are netted against the expert's position, logged and shown in the grid.</summary>
+''' <summary>Followed signals are netted against the expert's position, logged and shown in the grid.</summary>
 Public Class SignalTests
     Inherits SessionFixture
 

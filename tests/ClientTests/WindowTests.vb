@@ -29,7 +29,7 @@ Public MustInherit Class DialogFixture
 End Class
 
 ''' <summary>
-''' J9: the account dialog saves the API account with encrypted passwords and the sound choice, and shows them again;
+''' The account dialog saves the API account with encrypted passwords and the sound choice, and shows them again;
 ''' a cancelled file pick keeps the sound file.
 ''' </summary>
 Public Class AccountSettingTests
@@ -67,7 +67,7 @@ Public Class AccountSettingTests
     End Sub
 End Class
 
-''' <summary>J10: the signal dialog saves the order settings and the daily lot limit, which mainForm then shows.</summary>
+''' <summary>The signal dialog saves the order settings and the daily lot limit, which mainForm then shows.</summary>
 Public Class SignalSettingTests
     Inherits DialogFixture
 
@@ -91,7 +91,7 @@ Public Class SignalSettingTests
     End Sub
 End Class
 
-''' <summary>J11: the SMS dialog saves the SMS and mail settings with encrypted passwords and shows them again.</summary>
+''' <summary>The SMS dialog saves the SMS and mail settings with encrypted passwords and shows them again.</summary>
 Public Class SmsSettingTests
     Inherits DialogFixture
 
@@ -115,7 +115,7 @@ Public Class SmsSettingTests
     End Sub
 End Class
 
-''' <summary>J14, J15: tabs, the blinking label, the about window, writeErr's file, and closing with its three files.</summary>
+''' <summary>Tabs, the blinking label, the about window, writeErr's file, and closing with its three files.</summary>
 Public Class WindowTests
     Inherits DialogFixture
 
