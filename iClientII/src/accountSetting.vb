@@ -22,9 +22,8 @@ Public Class accountSetting
 
     Private Sub accountSetting_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Location = Cursor.Position
-        ' The constants above hold the same values: -26 is GCL_STYLE and 131072 is CS_DROPSHADOW.
         ' OR-ing the flag into the class style gives this borderless form a drop shadow.
-        Call SetClassLong(Me.Handle, -26, GetClassLong(Me.Handle, -26) Or 131072)
+        Call SetClassLong(Me.Handle, GCL_STYLE, GetClassLong(Me.Handle, GCL_STYLE) Or CS_DROPSHADOW)
 
         Try
             ' Only the custom sound (4) re-enables the browse button. Any value other than 0–4

@@ -348,9 +348,9 @@ Partial Public Class mainForm
                 Return
             ElseIf orderInfo.Commodity = "MXF" And Me._orderFIMTX = 0 Then
                 Return
-            ElseIf transactionType = 1 And Me._orderOption = 0 Then
+            ElseIf transactionType = SocketClient.TransactionType.Option And Me._orderOption = 0 Then
                 Return
-            ElseIf transactionType = 0 And (Not orderInfo.Commodity = "TXF" And Not orderInfo.Commodity = "MXF") And Me._orderOther = 0 Then
+            ElseIf transactionType = SocketClient.TransactionType.Open And (Not orderInfo.Commodity = "TXF" And Not orderInfo.Commodity = "MXF") And Me._orderOther = 0 Then
                 Return
             End If
 
@@ -363,7 +363,7 @@ Partial Public Class mainForm
                 orderInfo.Price = 0
 
                 orderInfo.Commodity = "TXO"
-                transactionType = 1
+                transactionType = SocketClient.TransactionType.Option
                 strikePrice = Me._orderTurnStrike
 
                 If Me._orderTurnCallPut = 1 Then
@@ -394,7 +394,7 @@ Partial Public Class mainForm
 
             End If
 
-            If transactionType = 0 Then
+            If transactionType = SocketClient.TransactionType.Open Then
                 If exchange = "TIM" Then
                     'api 下單
                     If Me._apiEnable Then
@@ -456,7 +456,7 @@ Partial Public Class mainForm
 
                 End If
 
-            ElseIf transactionType = 1 Then
+            ElseIf transactionType = SocketClient.TransactionType.Option Then
                 '選擇權
                 If callput = "Call" Then
                     ' The API takes C or P, and anything other than "Call" becomes P.

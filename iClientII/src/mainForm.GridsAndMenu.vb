@@ -98,16 +98,16 @@ Partial Public Class mainForm
                 For i As Integer = 0 To _order.Count - 1
                     DataGridView1.Rows.Add()
 
-                    If _order(i).Transaction = 0 Then
+                    If _order(i).Transaction = SocketClient.TransactionType.Open Then
                         DataGridView1(0, i).Value = _order(i).ExpertName
                         DataGridView1(1, i).Value = _order(i).FuturesExchangeName
                         DataGridView1(2, i).Value = _order(i).ProductName
                         DataGridView1(3, i).Value = _order(i).Month
                         Select Case _order(i).TradeFlag
-                            Case 0
+                            Case SocketClient.TradeType.Buy
                                 DataGridView1(4, i).Value = "買"
                                 DataGridView1(4, i).Style.ForeColor = Color.Red
-                            Case 1
+                            Case SocketClient.TradeType.Sell
                                 DataGridView1(4, i).Value = "賣"
                                 DataGridView1(4, i).Style.ForeColor = Color.Green
                         End Select
@@ -120,10 +120,10 @@ Partial Public Class mainForm
                         DataGridView1(2, i).Value = _order(i).ProductName & "," & _order(i).StrikePrice & "," & _order(i).CallPut
                         DataGridView1(3, i).Value = _order(i).Month
                         Select Case _order(i).TradeFlag
-                            Case 0
+                            Case SocketClient.TradeType.Buy
                                 DataGridView1(4, i).Value = "買"
                                 DataGridView1(4, i).Style.ForeColor = Color.Red
-                            Case 1
+                            Case SocketClient.TradeType.Sell
                                 DataGridView1(4, i).Value = "賣"
                                 DataGridView1(4, i).Style.ForeColor = Color.Green
                         End Select
