@@ -38,10 +38,9 @@ Public Class AutoUpdater
             For Each sw As SoftwareVersion In updateInfo.LstSoftwareVerstion
                 If localUpdateInfo.LstSoftwareVerstion.Where(Function(x) x.FileName = sw.FileName And x.Version = sw.Version).FirstOrDefault Is Nothing Then
                     blnNewVersion = True
-                    GoTo ExitFor
+                    Exit For
                 End If
             Next
-ExitFor:
             If blnNewVersion Then
                 Form1.lstUpdateInfo.Items.Add("有新版本請執行更新動作!!")
                 Form1.btnStart.Enabled = True

@@ -30,7 +30,6 @@ Public Class MultiAccount
                 End Using
 
             Catch ex As Exception
-                ex.Message.ToString()
             End Try
 
         End If

@@ -71,7 +71,6 @@ Public Class accountSetting
             chkApiRetryLogin.Checked = setting.ApiAutoRetryLogin
             nudApiRetrySec.Value = setting.ApiLoginRetrySec
         Catch ex As Exception
-            Dim buf As String() = ex.ToString().Split(vbCrLf)
             ' The detail is dropped, and the user is told to configure the account first.
             mainForm.systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString().Substring(0, 12) + " [ERR] 無法讀取帳號相關資訊，請先進行設定" + vbCrLf)
         End Try

@@ -79,9 +79,6 @@ Partial Public Class mainForm
 
                 Catch ex As Exception
 
-                    Dim test As String = ex.ToString()
-                    Dim result() As String = test.Split(vbCrLf)
-
                     ' TimeOfDay.ToString gives "09:05:03.1234567", and the first 12 characters
                     ' give "09:05:03.123".
                     systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString.Substring(0, 12) & " [ERR] 登入失敗" & vbCrLf)
@@ -93,9 +90,6 @@ Partial Public Class mainForm
                 End Try
 
             Catch ex As Exception
-
-                Dim test As String = ex.ToString()
-                Dim result() As String = test.Split(vbCrLf)
 
                 systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString.Substring(0, 12) & " [ERR] 無法讀取帳號相關資訊，請先進行設定" & vbCrLf)
                 _apiLoginFlag = 0

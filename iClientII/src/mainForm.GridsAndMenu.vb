@@ -169,7 +169,6 @@ Partial Public Class mainForm
 
     Public Sub readSignalSetting()
         Try
-            Dim Encrypt As New encode
             Using reader As XmlReader = XmlReader.Create(Application.StartupPath & "\system\signalSetting.xml")
                 reader.Read()
                 reader.ReadStartElement("signalSetting")
@@ -316,10 +315,7 @@ Partial Public Class mainForm
         Res = Req.GetResponse
         resStream = Res.GetResponseStream
         Str = New System.IO.StreamReader(resStream, System.Text.Encoding.GetEncoding("Big5"))
-        Do
-            ResTxt = Str.ReadToEnd
-            Exit Do
-        Loop
+        ResTxt = Str.ReadToEnd
         Res.Close()
         SMSGetWebTxt = ResTxt
     End Function

@@ -93,10 +93,10 @@ Partial Public Class mainForm
                 ' HKF orders go as limit orders at m_odPrice. Other exchanges go as market orders
                 ' with a zero price, so m_odPrice is not used.
                 If m_exchange = "HKF" Then
-                    m_odstring = (CType(m_time, String) + "|N|" + m_commodity + "|" + m_month + "|" + m_buySell + "|" _
+                    m_odstring = (m_time + "|N|" + m_commodity + "|" + m_month + "|" + m_buySell + "|" _
                                 + m_currency + "|LMT|" + CType(m_odPrice, String) + "|1|1|0|0|0|" + m_exchange + "|" + CType(m_odqty * ac.multiple, String))
                 Else
-                    m_odstring = (CType(m_time, String) + "|N|" + m_commodity + "|" + m_month + "|" + m_buySell + "|" _
+                    m_odstring = (m_time + "|N|" + m_commodity + "|" + m_month + "|" + m_buySell + "|" _
                                         + m_currency + "|MKT|0|0|0|0|0|0|" + m_exchange + "|" + CType(m_odqty * ac.multiple, String))
                 End If
                 systemMessage.AppendText(DateTime.Now.TimeOfDay.ToString.Substring(0, 12) & " " & AxLormemexOcxApi1.FFutureOrder(ac.branchCompanyCode, ac.accountCode, m_odstring) & vbCrLf)

@@ -49,7 +49,7 @@ Partial Public Class mainForm
 
         '宣告socket 連線類別
         If IO.File.Exists(Application.StartupPath & "\system\ip.txt") Then _ip = IO.File.ReadAllText(Application.StartupPath & "\system\ip.txt").Trim()
-        socket = New SocketClient.ClientSocket(_ip, Integer.Parse(CStr(_port)))
+        socket = New SocketClient.ClientSocket(_ip, _port)
         socket.registerDeleagte(AddressOf InsMessage)
         socket.registerTipDeleagte(AddressOf tipMessage)
 
@@ -86,8 +86,6 @@ Partial Public Class mainForm
         ' ORs the drop-shadow flag into the existing class style so the other class flags are
         ' kept.
         SetClassLong(CInt(Me.Handle), GCL_STYLE, GetClassLong(CInt(Me.Handle), GCL_STYLE) Or CS_DROPSHADOW)
-
-        Dim ver As String = loginForm._ver
 
         '設定系統顯示tab，預設為次帳號資料
         changeTab(1)

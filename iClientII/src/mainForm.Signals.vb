@@ -40,34 +40,25 @@ Partial Public Class mainForm
                     "價位：" + ord.SendPrice.ToString()
                 End If
 
-                Dim _ShowTime As Integer = 0
-                _ShowTime = settings.TipMsgSec
                 ' ShowBalloonTip takes its timeout in milliseconds, and TipMsgSec is passed to it
                 ' unchanged.
-                NotifyIcon1.ShowBalloonTip(_ShowTime, "有新訊號", tipText, ToolTipIcon.Info)
+                NotifyIcon1.ShowBalloonTip(settings.TipMsgSec, "有新訊號", tipText, ToolTipIcon.Info)
             End If
         Catch ex As Exception
             ' The exception is swallowed, so a failed tip never stops calcOrder from logging and
             ' sending the order.
-            Dim err As String = ex.Message.ToString
         End Try
     End Sub
 
     Private Sub calcOrder(recMessage As SocketMessage)
         PlaySound()
 
-        Dim time1 As Date = Date.Now
-        Dim time2 As Date
-
-        Dim bb As Boolean = True
-        Dim bc As String = String.Empty
-        Dim bd As String = String.Empty
         ' Signals are processed one at a time under a lock on the form, so the position list and
         ' the grid stay consistent. Every exit path must release this lock.
         Threading.Monitor.Enter(Me)
 
         Dim ord As Order = recMessage.ListOrder.FirstOrDefault
-        If Object.ReferenceEquals(ord, Nothing) Then
+        If ord Is Nothing Then
             ' The lock is released here because this early return skips the release at the end.
             Threading.Monitor.Exit(Me)
             Exit Sub
@@ -97,7 +88,7 @@ Partial Public Class mainForm
 
             ' With no opposite open record, the signal goes out as given, using its own side and size,
             ' and is then stored as a position.
-            If Object.ReferenceEquals(ff, Nothing) Then
+            If ff Is Nothing Then
                 '新單
                 Select Case ord.TradeFlag
                     Case TradeType.Buy

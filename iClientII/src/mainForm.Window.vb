@@ -290,7 +290,7 @@ Partial Public Class mainForm
                 FileClose(sysFileno)
                 ' The position is saved only when both coordinates are positive, so a negative
                 ' off-screen position is not stored.
-                If Me.Location.X.ToString > 0 And Me.Location.Y.ToString > 0 Then
+                If Me.Location.X > 0 And Me.Location.Y > 0 Then
                     Dim locFileName As String = Application.StartupPath & "\system\" & "Loc.txt"
                     If System.IO.File.Exists(locFileName) Then
                         System.IO.File.Delete(locFileName)

@@ -35,7 +35,6 @@ Public Class signalSetting
                 reader.ReadEndElement()
             End Using
         Catch exp As Exception
-            Dim sTemp() As String = exp.ToString().Split(vbNewLine)
         End Try
         ' 1 means send without confirmation. If the file could not be read this is 0, so the box
         ' stays unchecked.
@@ -82,7 +81,6 @@ Public Class signalSetting
             s_turnStrike = 0
             ' "1" selects Call.
             cp_turnStrike = "1"
-            Dim sTemp() As String = ex.ToString().Split(vbNewLine)
             ' Keeps hh:mm:ss.fff of the time of day, e.g. 09:15:30.1234567 becomes 09:15:30.123.
             mainForm.systemMessage.AppendText(Date.Now.TimeOfDay.ToString().Substring(0, 12) & " [ERR] " & "無法讀取跟單商品設定，請先進行設定" & vbCrLf)
         End Try

@@ -39,7 +39,6 @@ Public Class smsSettingForm
                 reader.ReadEndElement()
             End Using
         Catch ex As Exception
-            Dim errorMsg As String() = ex.ToString.Split(ControlChars.CrLf)
         End Try
 
         ' Only 1 turns a channel on; any other stored value leaves it off.
