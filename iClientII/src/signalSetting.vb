@@ -121,7 +121,6 @@ Public Class signalSetting
                 ComboBox1.Text = _cbType
             End If
         Catch exp As Exception
-            exp.Message.ToString()
         End Try
     End Sub
 
@@ -221,7 +220,6 @@ Public Class signalSetting
                 NumericUpDown2.Enabled = True
             End If
         Catch exp As Exception
-            exp.Message.ToString()
         End Try
     End Sub
 
@@ -238,7 +236,6 @@ Public Class signalSetting
                 NumericUpDown2.Enabled = False
             End If
         Catch exp As Exception
-            exp.Message.ToString()
         End Try
     End Sub
 
